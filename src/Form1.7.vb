@@ -41,7 +41,7 @@ Partial Public Class Form1
         ' All file paths are built from the current working directory, not the executable's
         ' folder. If the program is started from another directory, the files below are not found
         ' and the Abort path is taken.
-        RootFileDirectory = System.IO.Directory.GetCurrentDirectory() + "\"
+        RootFileDirectory = System.IO.Directory.GetCurrentDirectory() + System.IO.Path.DirectorySeparatorChar
 
 
         'This section catches an error if the system files are missing or 

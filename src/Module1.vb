@@ -1255,4 +1255,51 @@ Module Module1
         Return Result
     End Function
 
+    'The data files' encoding: printable ASCII without the quote and the escape mark "~".
+    Private Const CipherAlphabet As String = " !#$%&'()*+,-./0123456789:;<=>?@ABCDEFGHIJKLMNOPQRSTUVWXYZ[\]^_`abcdefghijklmnopqrstuvwxyz{|}"
+    Private Const CipherKey As String = "MoneyTracker"
+
+    Public Function EncryptString(ByVal PlainText As String) As String
+        'Shifts each character of the alphabet by the key letter for its position; any other
+        'character (a quote, CR, LF, "~" or non-ASCII) is written as "~" and its four hex digits.
+        Dim Result As New System.Text.StringBuilder
+        Dim Position As Integer
+        Dim Index As Integer
+        For Position = 0 To Len(PlainText) - 1
+            Index = CipherAlphabet.IndexOf(PlainText.Chars(Position))
+            If Index < 0 Then
+                Result.Append("~" & Convert.ToInt32(PlainText.Chars(Position)).ToString("X4"))
+            Else
+                Result.Append(CipherAlphabet.Chars((Index + AscW(CipherKey.Chars(Position Mod CipherKey.Length))) Mod CipherAlphabet.Length))
+            End If
+        Next
+        Return Result.ToString
+    End Function
+
+    Public Function DecryptString(ByVal CipherText As String) As String
+        'The exact inverse of EncryptString. The quotes WriteLine puts round a line, and anything
+        'else that is not part of the encoding, come back as they are, so it never throws.
+        Dim Result As New System.Text.StringBuilder
+        Dim Position As Integer = 0
+        Dim i As Integer = 0
+        Dim Index As Integer
+        Dim Code As Integer
+        Do While i < Len(CipherText)
+            Index = CipherAlphabet.IndexOf(CipherText.Chars(i))
+            If CipherText.Chars(i) = "~" AndAlso i + 4 < CipherText.Length AndAlso Integer.TryParse(CipherText.Substring(i + 1, 4), Globalization.NumberStyles.AllowHexSpecifier, Nothing, Code) Then
+                Result.Append(ChrW(Code))
+                Position = Position + 1
+                i = i + 5
+            ElseIf Index >= 0 Then
+                Result.Append(CipherAlphabet.Chars((Index - AscW(CipherKey.Chars(Position Mod CipherKey.Length)) Mod CipherAlphabet.Length + CipherAlphabet.Length) Mod CipherAlphabet.Length))
+                Position = Position + 1
+                i = i + 1
+            Else
+                Result.Append(CipherText.Chars(i))
+                i = i + 1
+            End If
+        Loop
+        Return Result.ToString
+    End Function
+
 End Module
