@@ -488,6 +488,10 @@ Partial Public Class Form1
 
         Try
 
+            ' Save removes the selected name from the list on a rename or a removal, which raises
+            ' this event with nothing selected: there is no account to switch to then.
+            If AccountToggle.SelectedIndex = -1 Then Exit Sub
+
             If NoOfAccounts > 0 Then
 
                 Dim AccountsIndex As Integer

@@ -44,6 +44,9 @@ Partial Public Class Form1
                         Dim TempCount As Integer
                         Dim TempString As String
                         Dim AccountFound As Boolean = False
+                        ' The typed balance is held in the open account's slot; it goes with the
+                        ' new account.
+                        TempString = Accounts(ActiveAccountNo).OpeningBalance
                         ' Takes the lowest free slot of the ten; once AccountFound is set, later
                         ' free slots are ignored.
                         For TempCount = 0 To 9
@@ -53,6 +56,7 @@ Partial Public Class Form1
                             End If
                         Next
                         Accounts(ActiveAccountNo).Name = ActiveAccountName
+                        Accounts(ActiveAccountNo).OpeningBalance = TempString
                         Accounts(ActiveAccountNo).NewAccount = False
                         Accounts(ActiveAccountNo).RemoveAccount = False
                         Accounts(ActiveAccountNo).Exists = True

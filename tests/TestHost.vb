@@ -34,7 +34,7 @@ Public Module TestHost
         Worker.SetApartmentState(ApartmentState.STA)
         Worker.Start()
         Worker.Join()
-        If Failure IsNot Nothing Then Throw New Exception(Failure.Message, Failure)
+        If Failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(Failure).Throw()
     End Sub
 
     ''' <summary>
@@ -84,6 +84,11 @@ Public Module TestHost
                        End Sub)
         Return Program
     End Function
+
+    ''' <summary>Writes a data file in the current folder as the program writes it.</summary>
+    Public Sub WriteData(ByVal FileName As String, ByVal ParamArray Lines() As String)
+        File.WriteAllLines(FileName, Array.ConvertAll(Lines, Function(Line) """" & EncryptString(Line) & """"))
+    End Sub
 
     ''' <summary>The decrypted lines of a data file in the current folder.</summary>
     Public Function ReadData(ByVal FileName As String) As String()
