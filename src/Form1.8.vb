@@ -576,8 +576,12 @@ Partial Public Class Form1
             Array.Sort(StringArray)
 
             ' ReDim without Preserve resets every row. Only the rows written back below hold data
-            ' afterwards.
+            ' afterwards; blank rows start with Cleared and Deleted "n", as ReadAccountFile sets them.
             ReDim TransactionArray(LastRow)
+            For RowIndex = 0 To LastRow
+                TransactionArray(RowIndex).Cleared = "n"
+                TransactionArray(RowIndex).Deleted = "n"
+            Next RowIndex
 
             ' Writing from the bottom row upward leaves the newest date on FirstTransactionRow.
             ArrayStartRow = FirstTransactionRow + NoOfTransactions - 1
