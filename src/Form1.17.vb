@@ -396,9 +396,10 @@ Partial Public Class Form1
                 Cleared15.Visible = True
 
                 ' VB's And evaluates both sides. The button's visibility is recalculated only
-                ' while direct debits exist and no change is pending; otherwise it keeps whatever
-                ' state it already had.
-                If NoOfDirectDebits > 0 And DDChangeMade = False Then
+                ' while direct debits exist and no change is pending (the row handlers note a
+                ' standing-order edit in ChangeMade, GetSetupArray in DDChangeMade); otherwise it
+                ' keeps whatever state it already had.
+                If NoOfDirectDebits > 0 And ChangeMade = False And DDChangeMade = False Then
                     ' The button is hidden first so that it appears only when
                     ' CalculateNoOfActualDD reports at least one.
                     AddDirectDebits.Visible = False

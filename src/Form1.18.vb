@@ -195,9 +195,9 @@ Partial Public Class Form1
                     UpArrow.Visible = True
                 End If
 
-                ' The down arrow is hidden only when DDStartRow is exactly 4, so that 4 + 15 = 19;
-                ' any other value shows it.
-                If DDStartRow + 15 = 19 Then
+                ' The down arrow is hidden once DDStartRow + 15 passes the last slot, 19, as the
+                ' arrow handlers do.
+                If DDStartRow + 15 > 19 Then
                     DownArrow.Visible = False
                 Else
                     DownArrow.Visible = True

@@ -90,13 +90,13 @@ Public Partial Class Form1
 									TransactionArray(x).Choice = "Debit"
 								End If
 								TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, LastDDDateFound)
+								' If stepping from the last booking does not land after today, the
+								' date is stepped from today instead, before it is split.
+								If TransactionArray(x).DateYYYYMMDD <= DateArraySearch Then TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, DateArraySearch)
 								TransactionDateArray = TransactionArray(x).DateYYYYMMDD
 								TransactionArray(x).DateYear = TransactionDateArray(0) & TransactionDateArray(1) & TransactionDateArray(2) & TransactionDateArray(3)
 								TransactionArray(x).DateMonth = MonthArray(CInt(CStr(TransactionDateArray(4) & TransactionDateArray(5))))
 								TransactionArray(x).DateDay = DayArray(CInt(CStr(TransactionDateArray(6) & TransactionDateArray(7))))
-								' If stepping from the last booking does not land after today, the
-								' date is stepped from today instead.
-								If TransactionArray(x).DateYYYYMMDD <= DateArraySearch Then TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, DateArraySearch)
 								
 							Else
 								

@@ -181,6 +181,7 @@ Partial Public Class Form1
                 Call SortDisplayArray()
                 Call SortUpdateArray()
                 If ModeIndex = 1 Then
+                    Call PutSetupArray()
                     Call TurnOffDisplay()
                     Call TurnOnDisplay()
                     SelectedField = "1s0"

@@ -1154,12 +1154,15 @@ Module Module1
                 ' The same fixed leap years as ValidDate and AddMonth; all three must change
                 ' together.
                 If (CDbl(Year) = 2004) Or (CDbl(Year) = 2008) Or (CDbl(Year) = 2012) Or (CDbl(Year) = 2016) Or (CDbl(Year) = 2020) Or (CDbl(Year) = 2024) Then
-                    Month = "03"
-                    Day = Convert.ToString(CDbl(Day) - 29)
-                    If Day.Length = 1 Then
-                        Dim TempString As String
-                        TempString = Day
-                        Day = "0" & TempString
+                    ' In a leap year February has 29 days, so day 29 stays in February.
+                    If CDbl(Day) > 29 Then
+                        Month = "03"
+                        Day = Convert.ToString(CDbl(Day) - 29)
+                        If Day.Length = 1 Then
+                            Dim TempString As String
+                            TempString = Day
+                            Day = "0" & TempString
+                        End If
                     End If
                 Else
                     Month = "03"

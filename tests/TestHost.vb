@@ -85,6 +85,11 @@ Public Module TestHost
         Return Program
     End Function
 
+    ''' <summary>The control of one of the fifteen rows, for instance Row(Program, "Amount", 3).</summary>
+    Public Function Row(ByVal Program As Form1, ByVal Name As String, ByVal Number As Integer) As Control
+        Return Program.Controls.Find(Name & Number, True)(0)
+    End Function
+
     ''' <summary>Writes a data file in the current folder as the program writes it.</summary>
     Public Sub WriteData(ByVal FileName As String, ByVal ParamArray Lines() As String)
         File.WriteAllLines(FileName, Array.ConvertAll(Lines, Function(Line) """" & EncryptString(Line) & """"))

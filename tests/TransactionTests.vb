@@ -1,10 +1,5 @@
 Public Class TransactionTests
 
-    ''' <summary>The control of one of the fifteen rows, for instance Row(Program, "Amount", 3).</summary>
-    Private Function Row(ByVal Program As Form1, ByVal Name As String, ByVal Number As Integer) As Control
-        Return Program.Controls.Find(Name & Number, True)(0)
-    End Function
-
     ''' <summary>Types a transaction into a row of Update mode as a user would.</summary>
     Private Sub TypeRow(ByVal Program As Form1, ByVal Number As Integer, ByVal Description As String, ByVal Amount As String, ByVal Choice As String, ByVal Day As String, ByVal Month As String, ByVal Year As String, Optional ByVal Cleared As Boolean = False)
         Row(Program, "Description", Number).Text = Description
