@@ -670,6 +670,9 @@ Partial Public Class Form1
             If GraphIndex = 1 Then
 
                 PrintGraph1.DefaultPageSettings = PrintPageSettings
+                ' The settings object is shared with the charts, which set Landscape on it, so the
+                ' statement sets portrait again.
+                PrintGraph1.DefaultPageSettings.Landscape = False
                 ' PrintNextLine is reset before each print so page output starts from the first
                 ' transaction row.
                 PrintNextLine = StartPrint

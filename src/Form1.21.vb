@@ -402,9 +402,9 @@ Partial Public Class Form1
                         Y1 = 111
                     End If
 
-                    ' With no transactions, only the opening balance is shown, as a red X near the
-                    ' first tick. Raising it by 7 px brings the 10-point mark onto the point.
-                    If NoOfTransactions = 0 Then    ' zero transactions
+                    ' With no transaction on the page, only the opening balance is shown, as a red X
+                    ' near the first tick. Raising it by 7 px brings the 10-point mark onto the point.
+                    If PrintNextLine > FirstTransactionRow + NoOfTransactions - 1 Then    ' no transaction on this page
                         P2 = 148
                         e.Graphics.DrawString("X", New Font("Arial", 10, FontStyle.Regular), RedBrush, P2, Y1 - 7)
                     Else
@@ -607,7 +607,7 @@ Partial Public Class Form1
                         Y1 = 391
                     End If
 
-                    If NoOfTransactions = 0 Then    ' zero transactions
+                    If PrintNextLine > FirstTransactionRow + NoOfTransactions - 1 Then    ' no transaction on this page
                         P2 = 148
                         e.Graphics.DrawString("X", New Font("Arial", 10, FontStyle.Regular), RedBrush, P2, Y1 - 7)
                     Else
@@ -905,7 +905,7 @@ Partial Public Class Form1
                         End If
                     End If
 
-                    If NoOfTransactions = 0 Then    ' zero transactions
+                    If PrintNextLine > FirstTransactionRow + NoOfTransactions - 1 Then    ' no transaction on this page
                         P2 = 149
                         e.Graphics.DrawString("X", New Font("Arial", 10, FontStyle.Regular), RedBrush, P2, Y1 - 7)
                     Else

@@ -389,10 +389,10 @@ Partial Public Class Form1
                             StripString = StripString & Convert.ToString(10000000 - CDbl(DisplayArray(RowIndex).Amount)) & ","
                         Else
                             StripString = StripString & "d"
-                            ' Debit amounts are left-padded with zeros to seven characters so
-                            ' string order follows numeric order. "12.50" becomes "d0012.50",
-                            ' which sorts before "d0150.00".
-                            For Index = DisplayArray(RowIndex).Amount.Length To 6
+                            ' Debit amounts are left-padded with zeros to nine characters, as
+                            ' long as 999999.99, so string order follows numeric order. "12.50"
+                            ' becomes "d000012.50", which sorts before "d000150.00".
+                            For Index = DisplayArray(RowIndex).Amount.Length To 8
                                 StripString = StripString & "0"
                             Next Index
                             StripString = StripString & DisplayArray(RowIndex).Amount & ","
