@@ -38,18 +38,18 @@ Public Module TestHost
     End Sub
 
     ''' <summary>
-    ''' Runs Body; each modal dialog that opens meanwhile is handed to Inside (when given), its text
+    ''' Runs Body; each modal dialog that opens meanwhile, the topmost first, is handed to Inside (when given), its text
     ''' is kept, and it is closed. Returns the texts, in order.
     ''' </summary>
     Public Function Dialogs(ByVal Body As Action, Optional ByVal Inside As Action(Of Form) = Nothing) As List(Of String)
         Dim Texts As New List(Of String)
         Dim Ticker As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler Ticker.Tick, Sub()
-                                    For Each Open As Form In Application.OpenForms
+                                    For Each Open As Form In Application.OpenForms.Cast(Of Form)().Reverse()
                                         If Open.Modal AndAlso Open.Visible Then
                                             If Inside IsNot Nothing Then Inside(Open)
                                             Texts.Add(DialogText(Open))
-                                            Open.DialogResult = DialogResult.Cancel
+                                            If Open.DialogResult = DialogResult.None Then Open.DialogResult = DialogResult.Cancel
                                             Exit For
                                         End If
                                     Next
