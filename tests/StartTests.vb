@@ -17,4 +17,22 @@ Public Class StartTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub DataFileLinesComeBackExactlyThroughWriteLineAndLineInput()
+        OnUi(Sub()
+                 NewFolder()
+                 Dim Text = "3,20240105,Mum's ""gift"" " & ChrW(163) & "5 ~0041" & vbCr & "x" & vbLf & ChrW(233) & ",Credit,5.00,y,"
+                 Assert.DoesNotMatch("[""\r\n]", EncryptString(Text))
+                 Assert.NotEqual(Text, EncryptString(Text))
+                 FileOpen(1, "Encoded.dat", OpenMode.Output)
+                 WriteLine(1, EncryptString(Text))
+                 FileClose(1)
+                 FileOpen(1, "Encoded.dat", OpenMode.Input)
+                 Assert.Equal("""" & Text & """", DecryptString(LineInput(1)))
+                 FileClose(1)
+                 Assert.Equal("", DecryptString(Nothing))
+                 DecryptString("""~12" & vbLf & "~zzzz""")
+             End Sub)
+    End Sub
+
 End Class
