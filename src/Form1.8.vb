@@ -17,6 +17,9 @@ Partial Public Class Form1
         Dim Counter As Integer
         Dim RowIndex As Integer
 
+        ' Save is hidden first, while the arrays still hold the last sorted account: hiding it
+        ' repaints the form.
+        SaveButton.Visible = False
         ' Both counts start at zero because the reading passes below only ever increment them.
         NoOfTransactions = 0
         NoOfDirectDebits = 0
@@ -212,9 +215,11 @@ Partial Public Class Form1
                             Accounts(ActiveAccountNo).RemoveAccount = False
                             Accounts(ActiveAccountNo).Exists = True
 
+                            ' ActiveAccountName is set first, so AccountNames_TextChanged does not
+                            ' count the read as a change.
                             OpeningBalances.Text = Accounts(ActiveAccountNo).OpeningBalance
-                            AccountNames.Text = Accounts(ActiveAccountNo).Name
                             ActiveAccountName = Accounts(ActiveAccountNo).Name
+                            AccountNames.Text = Accounts(ActiveAccountNo).Name
                             ActiveOpeningBalance = Accounts(ActiveAccountNo).OpeningBalance
 
                         Case 2
@@ -340,7 +345,7 @@ Partial Public Class Form1
         End If
 
         ' A freshly loaded account has no unsaved edits, so the change flags are cleared and
-        ' SaveButton is hidden on both branches.
+        ' SaveButton stays hidden on both branches.
         DDStartRow = 0
         ChangeMade = False
         DDChangeMade = False

@@ -110,4 +110,40 @@ Public Class DisplayTests
              End Sub)
     End Sub
 
+    ''' <summary>Current with no transaction and House with three; the program started on Current, in Display mode.</summary>
+    Private Function StartOnTwoAccounts() As Form1
+        NewFolder()
+        WriteData("AccountFile1.dat", "1,Current,250.00,")
+        WriteData("AccountFile2.dat", "1,House,1000.00,", "3,20240105,Salary,Credit,2100.00,n,", "3,20240110,Car repair,Debit,12500.00,n,", "3,20240115,Bonus,Credit,11000.00,n,")
+        Dim Program = Start()
+        Return Program
+    End Function
+
+    <Fact>
+    Public Sub SwitchingAccountShowsItsStatement()
+        OnUi(Sub()
+                 Dim Program = StartOnTwoAccounts()
+                 Assert.Empty(Dialogs(Sub() Program.AccountToggle.SelectedIndex = 1))
+                 Assert.Equal({"11,000.00|1,600.00|15th January 2024|Bonus", "12,500.00|(9,400.00)|10th January 2024|Car repair", "2,100.00|3,100.00|5th January 2024|Salary", "1,000.00|Opening Balance"}, Statement(Program))
+                 Program.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ASaveInDisplayModeWritesTheChange()
+        OnUi(Sub()
+                 Dim Program = StartOnTwoAccounts()
+                 Program.VisualModeToggle.PerformClick()
+                 Program.AccountToggle.SelectedIndex = 1
+                 Row(Program, "Description", 3).Text = "Wages"
+                 Program.VisualModeToggle.PerformClick()
+                 Program.VisualModeToggle.PerformClick()
+                 Assert.Equal("Display", Program.ModeIndicator.Text)
+                 Assert.Empty(Dialogs(Sub() Program.SaveButton.PerformClick()))
+                 Assert.Contains("""3,20240105,Wages,Credit,2100.00,n,""", ReadData("AccountFile2.dat"))
+                 Assert.Equal("2,100.00|3,100.00|5th January 2024|Wages", Statement(Program)(2))
+                 Program.Close()
+             End Sub)
+    End Sub
+
 End Class

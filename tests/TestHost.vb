@@ -49,6 +49,8 @@ Public Module TestHost
                                         If Open.Modal AndAlso Open.Visible Then
                                             If Inside IsNot Nothing Then Inside(Open)
                                             Texts.Add(DialogText(Open))
+                                            ' A dialog raised from Paint comes back at once, as each close repaints: hide the program to end the loop.
+                                            If Texts.Count > 1 AndAlso Texts.Last() = Texts(Texts.Count - 2) Then Application.OpenForms.Cast(Of Form)().Where(Function(Other) Not Other.Modal).ToList().ForEach(Sub(Other) Other.Hide())
                                             If Open.DialogResult = DialogResult.None Then Open.DialogResult = DialogResult.Cancel
                                             Exit For
                                         End If
