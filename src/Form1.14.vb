@@ -256,9 +256,10 @@ Partial Public Class Form1
                             'Check Description
                             j = 0
                             While j <= 19 And FaultFound = False
-                                ' This compares against all 20 rows, including rows marked
-                                ' deleted. Blank descriptions never count as duplicates.
-                                If DirectDebitArray(i).Description = DirectDebitArray(j).Description And Not DirectDebitArray(i).Description = "" And Not i = j Then
+                                ' This compares against the other rows not marked deleted, as
+                                ' those are left out of the file. Blank descriptions never count
+                                ' as duplicates.
+                                If DirectDebitArray(i).Description = DirectDebitArray(j).Description And Not DirectDebitArray(i).Description = "" And Not i = j And Not DirectDebitArray(j).Deleted = "y" Then
                                     MsgBox("The description " & DirectDebitArray(i).Description & " already exists.")
                                     SelectedField = "1d" & Convert.ToString(i)
                                     FaultFound = True
@@ -397,6 +398,8 @@ Partial Public Class Form1
             LineOfText = vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & DisplayCashValue(Convert.ToString(ActiveOpeningBalance)) & vbTab & vbTab & vbTab & vbTab & vbTab & "Opening Balance"
             DisplayBox.Items.Add(LineOfText)
         End If
+        blackBrush.Dispose()
+        drawFont.Dispose()
     End Sub
 
 #End Region

@@ -748,6 +748,12 @@ Partial Public Class Form1
                 RightArrow.Visible = False
             End If
         End If
+        BlackBrush.Dispose()
+        RedBrush.Dispose()
+        WhiteBrush.Dispose()
+        GreenBrush.Dispose()
+        MyArial.Dispose()
+        MyArialSmall.Dispose()
 
     End Sub
 

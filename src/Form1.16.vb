@@ -335,9 +335,9 @@ Partial Public Class Form1
                     Else
                         NewPoint = 111
                     End If
-                    ' With no transactions there is no earlier point to connect to. The opening
-                    ' balance is therefore marked with a red X beside the first tick at x 155.
-                    If NoOfTransactions = 0 Then
+                    ' With no transaction on the page there is no earlier point to connect to. The
+                    ' opening balance is therefore marked with a red X beside the first tick at x 155.
+                    If G3StartColumn > FirstTransactionRow + NoOfTransactions - 1 Then
                         Xdate = 148
                         GraphicsChart.DrawString("X", bigFont, RedBrush, Xdate, NewPoint - 7)
                     Else
@@ -507,7 +507,7 @@ Partial Public Class Form1
                         NewPoint = 391
                     End If
                     'draw graph line
-                    If NoOfTransactions = 0 Then
+                    If G3StartColumn > FirstTransactionRow + NoOfTransactions - 1 Then
                         Xdate = 148
                         GraphicsChart.DrawString("X", bigFont, RedBrush, Xdate, NewPoint - 7)
                     Else
@@ -793,7 +793,7 @@ Partial Public Class Form1
                         End If
                     End If
                     ' The X goes at x 149 here, against 148 in the other two branches.
-                    If NoOfTransactions = 0 Then
+                    If G3StartColumn > FirstTransactionRow + NoOfTransactions - 1 Then
                         Xdate = 149
                         GraphicsChart.DrawString("X", bigFont, RedBrush, Xdate, NewPoint - 7)
                     Else
@@ -823,5 +823,11 @@ Partial Public Class Form1
             End If
 
         End If
+        BlackBrush.Dispose()
+        RedBrush.Dispose()
+        WhiteBrush.Dispose()
+        GreenBrush.Dispose()
+        bigFont.Dispose()
+        smallFont.Dispose()
     End Sub
 End Class

@@ -396,6 +396,8 @@ Partial Public Class Form1
         GraphicsChart.FillRectangle(PenBlack, 24, 40, 864, 2)
         GraphicsChart.FillRectangle(PenBlack, 888, 40, 2, 428)
         GraphicsChart.FillRectangle(PenBlack, 24, 468, 866, 2)
+        PenBlack.Dispose()
+        PenBlue.Dispose()
 
     End Sub
     ''' <summary>

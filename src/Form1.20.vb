@@ -805,6 +805,10 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
 
         End If
     End If
+    PageOneBrush.Dispose()
+    ZeroLineBrush.Dispose()
+    WhiteBrush.Dispose()
+    GreenBrush.Dispose()
 End Sub
 
 #End Region

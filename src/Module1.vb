@@ -399,7 +399,7 @@ Module Module1
     Public Function ValidDescription(ByVal Description As String) As Boolean
         'Checks that the description field is valid i.e. it isnt significantly long and doesnt contain commas
         ValidDescription = True
-        StripSpaces(Description)
+        Description = StripSpaces(Description)
         If Description <> "" Then
             If Description.Length > 50 Then
                 MsgBox("The " & Description & " description must not be over 50 characters long.")
@@ -806,9 +806,9 @@ Module Module1
     End Function
 
     ''' <summary>
-    ''' FullDate is a four-digit year, a full month name and a day with a two-letter suffix, run
-    ''' together. For example, "2001January5th" gives "20010105" and "2001March21st" gives
-    ''' "20010321". The day must not start with 0.
+    ''' FullDate is a four-digit year, a full month name and a day with a two-letter suffix or none,
+    ''' run together. For example, "2001January5th" gives "20010105" and "2001March21st" or
+    ''' "2001March21" gives "20010321". The day must not start with 0.
     ''' </summary>
     Public Function ConvertYYYYMMDD(ByVal FullDate As String) As String
         'Used in add transaction screen. After defaulting to date of system change the date into YYYYMMDD
@@ -869,8 +869,10 @@ Module Module1
         TempString = FullDate
         TempString = TempString.Remove(0, 4)
         TempString = TempString.Remove(0, length)
-        ' The day text is one or two digits plus a two-letter suffix. Three characters therefore
-        ' means a single digit, which gets a leading 0.
+        ' The day text is one or two digits plus a two-letter suffix; a day typed as a bare number,
+        ' which ValidDay accepts, gets one. Three characters therefore means a single digit, which
+        ' gets a leading 0.
+        If IsNumeric(TempString) Then TempString = TempString & "th"
         If TempString.Length = 3 Then
             TempString = TempString.Remove(1, 2)
             Year = Year & "0" & TempString
@@ -883,13 +885,15 @@ Module Module1
     End Function
 
     ''' <summary>
-    ''' Expects one or two digits followed by a two-letter suffix; for example, "1st" gives "01" and
-    ''' "12th" gives "12". The suffix is dropped by its length, not by its letters.
+    ''' Expects one or two digits, followed by a two-letter suffix or none; for example, "1st" or "1"
+    ''' gives "01" and "12th" gives "12". The suffix is dropped by its length, not by its letters.
     ''' </summary>
     Public Function ConvertDayNo(ByVal strDayNo As String) As String
         'Conditional Direct Debits require the day of specified month to fall on so a 1st or 12th need to be converted to 01 or 12
         Dim strDayNumber As String
         strDayNumber = strDayNo
+        ' A day typed as a bare number, which ValidDays accepts, gets a suffix like the list's.
+        If IsNumeric(strDayNumber) Then strDayNumber = strDayNumber & "th"
         If strDayNumber.Length = 3 Then
             strDayNumber = strDayNumber.Remove(1, 2)
             ConvertDayNo = "0" & strDayNumber

@@ -33,7 +33,7 @@ Public Class StandingOrderTests
     Public Sub StandingOrdersAreSavedAndReadBack()
         OnUi(Sub()
                  Dim Program = StartInSetup()
-                 TypeOrder(Program, 1, "Rent", "400", "Debit", "1st", "")
+                 TypeOrder(Program, 1, "Rent", "400", "Debit", "1", "")
                  TypeOrder(Program, 2, "Paper", "3.5", "Debit", "", "2")
                  Assert.Empty(Dialogs(Sub() Program.SaveButton.PerformClick()))
                  Assert.Equal({"""1,Current,100.00,""", """2,Rent,Debit,400.00,01,m,""", """2,Paper,Debit,3.50,02,w,"""}, ReadData("AccountFile1.dat"))

@@ -30,6 +30,7 @@ Public Class TransactionTests
                  For Number = 4 To 15
                      TypeRow(Program, Number, "Item" & Number, Number & ".25", "Debit", Number & "th", "February", "2024", Cleared:=(Number = 4))
                  Next
+                 Row(Program, "Day", 4).Text = "4"
                  For Page = 1 To 5
                      Program.UpArrow.PerformClick()
                  Next
