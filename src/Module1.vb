@@ -869,17 +869,8 @@ Module Module1
         TempString = FullDate
         TempString = TempString.Remove(0, 4)
         TempString = TempString.Remove(0, length)
-        ' The day text is one or two digits plus a two-letter suffix; a day typed as a bare number,
-        ' which ValidDay accepts, gets one. Three characters therefore means a single digit, which
-        ' gets a leading 0.
-        If IsNumeric(TempString) Then TempString = TempString & "th"
-        If TempString.Length = 3 Then
-            TempString = TempString.Remove(1, 2)
-            Year = Year & "0" & TempString
-        Else
-            TempString = TempString.Remove(2, 2)
-            Year = Year & TempString
-        End If
+        ' The day text, with or without its suffix, becomes two digits as a standing order's day does.
+        Year = Year & ConvertDayNo(TempString)
         ConvertYYYYMMDD = Year
 
     End Function
