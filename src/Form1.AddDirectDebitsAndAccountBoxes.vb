@@ -73,8 +73,8 @@ Public Partial Class Form1
 							TransactionArray(x).DateYear = TransactionDateArray(0) & TransactionDateArray(1) & TransactionDateArray(2) & TransactionDateArray(3)
 							' Characters 4-5 give the month number (01 gives 1) as the MonthArray
 							' index. Characters 6-7 give the day number as the DayArray index.
-							TransactionArray(x).DateMonth = MonthArray(CInt(CStr(TransactionDateArray(4) & TransactionDateArray(5))))
-							TransactionArray(x).DateDay = DayArray(CInt(CStr(TransactionDateArray(6) & TransactionDateArray(7))))
+							TransactionArray(x).DateMonth = MonthArray(CInt(TransactionDateArray(4) & TransactionDateArray(5)))
+							TransactionArray(x).DateDay = DayArray(CInt(TransactionDateArray(6) & TransactionDateArray(7)))
 						Else
 							' CDbl fails on text that is not a number. Above 4, one entry is
 							' booked. At 4 or below, every step that stays in the month of the
@@ -95,8 +95,8 @@ Public Partial Class Form1
 								If TransactionArray(x).DateYYYYMMDD <= DateArraySearch Then TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, DateArraySearch)
 								TransactionDateArray = TransactionArray(x).DateYYYYMMDD
 								TransactionArray(x).DateYear = TransactionDateArray(0) & TransactionDateArray(1) & TransactionDateArray(2) & TransactionDateArray(3)
-								TransactionArray(x).DateMonth = MonthArray(CInt(CStr(TransactionDateArray(4) & TransactionDateArray(5))))
-								TransactionArray(x).DateDay = DayArray(CInt(CStr(TransactionDateArray(6) & TransactionDateArray(7))))
+								TransactionArray(x).DateMonth = MonthArray(CInt(TransactionDateArray(4) & TransactionDateArray(5)))
+								TransactionArray(x).DateDay = DayArray(CInt(TransactionDateArray(6) & TransactionDateArray(7)))
 								
 							Else
 								
@@ -115,8 +115,8 @@ Public Partial Class Form1
 								If TransactionArray(x).DateYYYYMMDD <= DateArraySearch Then TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, DateArraySearch)
 								TransactionDateArray = TransactionArray(x).DateYYYYMMDD
 								TransactionArray(x).DateYear = TransactionDateArray(0) & TransactionDateArray(1) & TransactionDateArray(2) & TransactionDateArray(3)
-								TransactionArray(x).DateMonth = MonthArray(CInt(CStr(TransactionDateArray(4) & TransactionDateArray(5))))
-								TransactionArray(x).DateDay = DayArray(CInt(CStr(TransactionDateArray(6) & TransactionDateArray(7))))
+								TransactionArray(x).DateMonth = MonthArray(CInt(TransactionDateArray(4) & TransactionDateArray(5)))
+								TransactionArray(x).DateDay = DayArray(CInt(TransactionDateArray(6) & TransactionDateArray(7)))
 								' From here LastDDDateFound holds only a two-digit month, not a
 								' full date. The loop compares the month of the next step with the
 								' month of this booking.
@@ -141,11 +141,11 @@ Public Partial Class Form1
 									Else
 										TransactionArray(x).Choice = "Debit"
 									End If
-									TransactionArray(x).DateYYYYMMDD = CStr(DDYYYYMMDD)
+									TransactionArray(x).DateYYYYMMDD = DDYYYYMMDD
 									TransactionDateArray = TransactionArray(x).DateYYYYMMDD
 									TransactionArray(x).DateYear = TransactionDateArray(0) & TransactionDateArray(1) & TransactionDateArray(2) & TransactionDateArray(3)
-									TransactionArray(x).DateMonth = MonthArray(CInt(CStr(TransactionDateArray(4) & TransactionDateArray(5))))
-									TransactionArray(x).DateDay = DayArray(CInt(CStr(TransactionDateArray(6) & TransactionDateArray(7))))
+									TransactionArray(x).DateMonth = MonthArray(CInt(TransactionDateArray(4) & TransactionDateArray(5)))
+									TransactionArray(x).DateDay = DayArray(CInt(TransactionDateArray(6) & TransactionDateArray(7)))
 									
 									DDYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, TransactionArray(x).DateYYYYMMDD)
 									TransactionDateArray = DDYYYYMMDD
@@ -171,8 +171,8 @@ Public Partial Class Form1
 						TransactionArray(x).DateYYYYMMDD = AddMonth(DirectDebitArray(i).DayWeekNo)
 						TransactionDateArray = TransactionArray(x).DateYYYYMMDD
 						TransactionArray(x).DateYear = TransactionDateArray(0) & TransactionDateArray(1) & TransactionDateArray(2) & TransactionDateArray(3)
-						TransactionArray(x).DateMonth = MonthArray(CInt(CStr(TransactionDateArray(4) & TransactionDateArray(5))))
-						TransactionArray(x).DateDay = DayArray(CInt(CStr(TransactionDateArray(6) & TransactionDateArray(7))))
+						TransactionArray(x).DateMonth = MonthArray(CInt(TransactionDateArray(4) & TransactionDateArray(5)))
+						TransactionArray(x).DateDay = DayArray(CInt(TransactionDateArray(6) & TransactionDateArray(7)))
 					Else
 						If CDbl(DirectDebitArray(i).DayWeekNo) > 4 Then
 							TransactionArray(x).Description = DirectDebitArray(i).Description
@@ -187,8 +187,8 @@ Public Partial Class Form1
 							TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, DateArraySearch)
 							TransactionDateArray = TransactionArray(x).DateYYYYMMDD
 							TransactionArray(x).DateYear = TransactionDateArray(0) & TransactionDateArray(1) & TransactionDateArray(2) & TransactionDateArray(3)
-							TransactionArray(x).DateMonth = MonthArray(CInt(CStr(TransactionDateArray(4) & TransactionDateArray(5))))
-							TransactionArray(x).DateDay = DayArray(CInt(CStr(TransactionDateArray(6) & TransactionDateArray(7))))
+							TransactionArray(x).DateMonth = MonthArray(CInt(TransactionDateArray(4) & TransactionDateArray(5)))
+							TransactionArray(x).DateDay = DayArray(CInt(TransactionDateArray(6) & TransactionDateArray(7)))
 						Else
 							TransactionArray(x).Description = DirectDebitArray(i).Description
 							TransactionArray(x).Amount = DirectDebitArray(i).Amount
@@ -202,8 +202,8 @@ Public Partial Class Form1
 							TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, DateArraySearch)
 							TransactionDateArray = TransactionArray(x).DateYYYYMMDD
 							TransactionArray(x).DateYear = TransactionDateArray(0) & TransactionDateArray(1) & TransactionDateArray(2) & TransactionDateArray(3)
-							TransactionArray(x).DateMonth = MonthArray(CInt(CStr(TransactionDateArray(4) & TransactionDateArray(5))))
-							TransactionArray(x).DateDay = DayArray(CInt(CStr(TransactionDateArray(6) & TransactionDateArray(7))))
+							TransactionArray(x).DateMonth = MonthArray(CInt(TransactionDateArray(4) & TransactionDateArray(5)))
+							TransactionArray(x).DateDay = DayArray(CInt(TransactionDateArray(6) & TransactionDateArray(7)))
 							CurrentDDDateArraySearch = CStr(TransactionDateArray(4)) & CStr(TransactionDateArray(5))
 							DDYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, TransactionArray(x).DateYYYYMMDD)
 							TransactionDateArray = DDYYYYMMDD
@@ -221,11 +221,11 @@ Public Partial Class Form1
 								Else
 									TransactionArray(x).Choice = "Debit"
 								End If
-								TransactionArray(x).DateYYYYMMDD = CStr(DDYYYYMMDD)
+								TransactionArray(x).DateYYYYMMDD = DDYYYYMMDD
 								TransactionDateArray = TransactionArray(x).DateYYYYMMDD
 								TransactionArray(x).DateYear = TransactionDateArray(0) & TransactionDateArray(1) & TransactionDateArray(2) & TransactionDateArray(3)
-								TransactionArray(x).DateMonth = MonthArray(CInt(CStr(TransactionDateArray(4) & TransactionDateArray(5))))
-								TransactionArray(x).DateDay = DayArray(CInt(CStr(TransactionDateArray(6) & TransactionDateArray(7))))
+								TransactionArray(x).DateMonth = MonthArray(CInt(TransactionDateArray(4) & TransactionDateArray(5)))
+								TransactionArray(x).DateDay = DayArray(CInt(TransactionDateArray(6) & TransactionDateArray(7)))
 								DDYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, TransactionArray(x).DateYYYYMMDD)
 								TransactionDateArray = DDYYYYMMDD
 								LastDDDateFound = CStr(TransactionDateArray(4)) & CStr(TransactionDateArray(5))

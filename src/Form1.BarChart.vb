@@ -45,7 +45,7 @@ Partial Public Class Form1
 
         Dim i2, j, k, i6 As Integer
         Dim NormalisedAmount, ZeroPosition, YAxisValue As Single
-        Dim TempString, VScalingT, TempString2 As String
+        Dim TempString, VScalingT As String
         Dim DisplayDate As String
         Dim CreditXPosition, StringLength, Amount As Integer
         Dim YPosition As Single
@@ -173,8 +173,7 @@ Partial Public Class Form1
                 ' Negative labels drop the minus sign and use brackets: -112 becomes "(112)".
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                     
                 End If
                 StringLength = TempString.Length
@@ -184,8 +183,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                     
                 End If
                 StringLength = TempString.Length
@@ -195,8 +193,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                     
                 End If
                 StringLength = TempString.Length
@@ -206,8 +203,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                     
                 End If
                 StringLength = TempString.Length
@@ -217,8 +213,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                     
                 End If
                 StringLength = TempString.Length
@@ -228,8 +223,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                     
                 End If
                 StringLength = TempString.Length
@@ -239,8 +233,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                     
                 End If
                 StringLength = TempString.Length
@@ -250,8 +243,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                     
                 End If
                 StringLength = TempString.Length
@@ -280,8 +272,7 @@ Partial Public Class Form1
                             ' Amounts for any Choice other than "Credit" are bracketed. Bar labels
                             ' are centred on the bar at about 2 pixels per character either side.
                             If DisplayArray(i2).Choice <> "Credit" Then
-                                TempString2 = TempString
-                                TempString = "(" + TempString2 + ")"
+                                TempString = "(" + TempString + ")"
                             End If
                             GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, PColumn - (TempString.Length * 2), PRow)
                         Else
@@ -439,8 +430,7 @@ Partial Public Class Form1
                             ElseIf OrderIndex = 2 Then
                                 TempString = ConvertAmount(DisplayArray(i2).Amount)
                                 If DisplayArray(i2).Choice <> "Credit" Then
-                                    TempString2 = TempString
-                                    TempString = "(" + TempString2 + ")"
+                                    TempString = "(" + TempString + ")"
                                 End If
                                 GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, PColumn - (TempString.Length * 2), PRow)
                             Else
@@ -544,8 +534,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                 End If
                 StringLength = TempString.Length
                 GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, 80 - (StringLength * 4), 72 + 315)
@@ -554,8 +543,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                 End If
                 StringLength = TempString.Length
                 GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, 80 - (StringLength * 4), 72 + 275)
@@ -564,8 +552,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                 End If
                 StringLength = TempString.Length
                 GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, 80 - (StringLength * 4), 72 + 235)
@@ -574,8 +561,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                 End If
                 StringLength = TempString.Length
                 GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, 80 - (StringLength * 4), 72 + 195)
@@ -584,8 +570,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                 End If
                 StringLength = TempString.Length
                 GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, 80 - (StringLength * 4), 72 + 155)
@@ -594,8 +579,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                 End If
                 StringLength = TempString.Length
                 GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, 80 - (StringLength * 4), 72 + 115)
@@ -604,8 +588,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                 End If
                 StringLength = TempString.Length
                 GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, 80 - (StringLength * 4), 72 + 75)
@@ -614,8 +597,7 @@ Partial Public Class Form1
                 TempString = Convert.ToString(Amount)
                 If Amount < 0 Then
                     TempString = TempString.Remove(0, 1)
-                    TempString2 = TempString
-                    TempString = "(" + TempString2 + ")"
+                    TempString = "(" + TempString + ")"
                 End If
                 StringLength = TempString.Length
                 GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, 80 - (StringLength * 4), 72 + 35)
@@ -668,8 +650,7 @@ Partial Public Class Form1
                             ElseIf OrderIndex = 2 Then
                                 TempString = ConvertAmount(DisplayArray(i2).Amount)
                                 If DisplayArray(i2).Choice <> "Credit" Then
-                                    TempString2 = TempString
-                                    TempString = "(" + TempString2 + ")"
+                                    TempString = "(" + TempString + ")"
                                 End If
                                 GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, PColumn - (TempString.Length * 2), PRow)
                             Else

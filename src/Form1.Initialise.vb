@@ -26,7 +26,6 @@ Partial Public Class Form1
     Private Sub Initialise()
         'Initialises the Money Tracker program ready for processing.
 
-        Dim FileName As String
         Dim Day_Len As Integer
         Dim iCount As Integer
         Dim Month_Len As Integer
@@ -63,24 +62,15 @@ Partial Public Class Form1
             RightArrow.Image = Image.FromFile(RootFileDirectory & "RightArrow.jpg")
             ExitDoor.Image = Image.FromFile(RootFileDirectory & "ExitDoor.jpg")
 
-            FileName = (RootFileDirectory & "Order.cur")
-            OrderToggle.Cursor = New Cursor(FileName)
-            FileName = (RootFileDirectory & "Graph.cur")
-            GraphToggle.Cursor = New Cursor(FileName)
-            FileName = (RootFileDirectory & "Print.cur")
-            Printer.Cursor = New Cursor(FileName)
-            FileName = (RootFileDirectory & "Add.cur")
-            AddDirectDebits.Cursor = New Cursor(FileName)
-            FileName = (RootFileDirectory & "Save.cur")
-            SaveButton.Cursor = New Cursor(FileName)
-            FileName = (RootFileDirectory & "Help.cur")
-            Help.Cursor = New Cursor(FileName)
-            FileName = (RootFileDirectory & "Licence.cur")
-            Key.Cursor = New Cursor(FileName)
-            FileName = (RootFileDirectory & "Exit.cur")
-            ExitToggle.Cursor = New Cursor(FileName)
-            FileName = (RootFileDirectory & "Bye.cur")
-            ExitDoor.Cursor = New Cursor(FileName)
+            OrderToggle.Cursor = New Cursor(RootFileDirectory & "Order.cur")
+            GraphToggle.Cursor = New Cursor(RootFileDirectory & "Graph.cur")
+            Printer.Cursor = New Cursor(RootFileDirectory & "Print.cur")
+            AddDirectDebits.Cursor = New Cursor(RootFileDirectory & "Add.cur")
+            SaveButton.Cursor = New Cursor(RootFileDirectory & "Save.cur")
+            Help.Cursor = New Cursor(RootFileDirectory & "Help.cur")
+            Key.Cursor = New Cursor(RootFileDirectory & "Licence.cur")
+            ExitToggle.Cursor = New Cursor(RootFileDirectory & "Exit.cur")
+            ExitDoor.Cursor = New Cursor(RootFileDirectory & "Bye.cur")
 
         Catch
             Abort("A system file is either missing or corrupted.")

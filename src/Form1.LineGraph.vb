@@ -163,8 +163,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 ' Labels sit on every second gridline, 4 px above the tick. The x of 80 - 4 *
@@ -175,8 +174,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 347)
@@ -185,8 +183,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 307)
@@ -195,8 +192,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 267)
@@ -205,8 +201,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 227)
@@ -215,8 +210,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 187)
@@ -225,8 +219,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 147)
@@ -235,8 +228,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 107)
@@ -264,8 +256,7 @@ Partial Public Class Form1
                             ' Any entry whose Choice is not "Credit" shows its amount in
                             ' parentheses, matching how negative scale labels are shown.
                             If DisplayArray(Col).Choice <> "Credit" Then
-                                DateString = LabelString
-                                LabelString = "(" & DateString & ")"
+                                LabelString = "(" & LabelString & ")"
                             End If
                             GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), ArrayIndex)
                         Else
@@ -448,8 +439,7 @@ Partial Public Class Form1
                         ElseIf OrderIndex = 2 Then
                             LabelString = ConvertAmount(DisplayArray(Col).Amount)
                             If DisplayArray(Col).Choice <> "Credit" Then
-                                DateString = LabelString
-                                LabelString = "(" & DateString & ")"
+                                LabelString = "(" & LabelString & ")"
                             End If
                             GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), ArrayIndex)
                         Else
@@ -562,8 +552,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 387)
@@ -572,8 +561,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 347)
@@ -582,8 +570,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 307)
@@ -592,8 +579,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 267)
@@ -602,8 +588,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 227)
@@ -612,8 +597,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 187)
@@ -622,8 +606,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 147)
@@ -632,8 +615,7 @@ Partial Public Class Form1
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
-                    DateString = LabelString
-                    LabelString = "(" & DateString & ")"
+                    LabelString = "(" & LabelString & ")"
                 End If
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 107)
@@ -685,8 +667,7 @@ Partial Public Class Form1
                         ElseIf OrderIndex = 2 Then
                             LabelString = ConvertAmount(DisplayArray(Col).Amount)
                             If DisplayArray(Col).Choice <> "Credit" Then
-                                DateString = LabelString
-                                LabelString = "(" & DateString & ")"
+                                LabelString = "(" & LabelString & ")"
                             End If
                             GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), ArrayIndex)
                         Else

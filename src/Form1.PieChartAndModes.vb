@@ -68,7 +68,6 @@ Partial Public Class Form1
             Dim i As Integer
             Dim MaxSmallTransactions As Integer
             Dim TotalAmount As Single
-            Dim UROf100 As Double
             Dim StartDegreesUR, SweepsUR As Single
             Dim LocationKey As Integer
             Dim ColourIndex As Integer
@@ -105,8 +104,7 @@ Partial Public Class Form1
                 End If
 
                 'Calculate the relative magnitudes of 
-                UROf100 = CDbl(DisplayArray(i).Amount) / TotalAmount * 360
-                SweepsUR = CSng(UROf100)
+                SweepsUR = CSng(CDbl(DisplayArray(i).Amount) / TotalAmount * 360)
                 GraphicsChart.DrawPie(ColourBlack, 310, 100, 300, 300, StartDegreesUR, SweepsUR)
                 GraphicsChart.FillPie(ColourArray(ColourIndex), 310, 100, 300, 300, StartDegreesUR, SweepsUR)
                 GraphicsChart.FillRectangle(ColourArray(ColourIndex), 710, LocationKey, 5, 5)
@@ -130,13 +128,11 @@ Partial Public Class Form1
 
         Dim BlackBrush As New SolidBrush(Color.Black)
         Dim DescriptionFont As New Font("Arial", 10.0!)
-        Dim CursorStr As String
 
         Try
             ' Loading the cursor comes first, so an unreadable file aborts before any controls
             ' change.
-            CursorStr = RootFileDirectory & "Update.cur"
-            VisualModeToggle.Cursor = New Cursor(CursorStr)
+            VisualModeToggle.Cursor = New Cursor(RootFileDirectory & "Update.cur")
             OrderToggle.Visible = True
             GraphToggle.Visible = True
 
@@ -217,14 +213,12 @@ Partial Public Class Form1
     Private Sub TurnOnUpdate()
 
         Dim Counter As Integer
-        Dim CursorStr As String
 
         Try
 
             ' New Cursor throws if the file cannot be read, which sends control to the Abort call
             ' below.
-            CursorStr = RootFileDirectory & "Setup.cur"
-            VisualModeToggle.Cursor = New Cursor(CursorStr)
+            VisualModeToggle.Cursor = New Cursor(RootFileDirectory & "Setup.cur")
             DeleteLabel.Visible = True
             TransactionLabel1.Visible = True
             AmountLabel.Visible = True

@@ -16,7 +16,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
     Dim Index As Integer = FirstTransactionRow
     Dim I, J, K, L, M, N, Z As Integer
     Dim Max, Min, Value, OX As Single
-    Dim GraphType, Graph1, Graph2, StrDate, StrDesc As String
+    Dim GraphType, Graph2, StrDate, StrDesc As String
     Dim MonthGraphLimit, ZeroPoint, XCord, Display, OY As Integer
 
     'Header
@@ -166,8 +166,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 387)       'graph 1st line
@@ -176,8 +175,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 347)     'graph 2nd line
@@ -186,8 +184,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 307)     'graph 3rd line
@@ -196,8 +193,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 267)    'graph 4th line
@@ -206,8 +202,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 227)     'graph 5th line
@@ -216,8 +211,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 187)   'graph 6h line
@@ -226,8 +220,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 147)     'graph 7th line
@@ -236,8 +229,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 107)     'graph 0th line
@@ -271,8 +263,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
                             Graph2 = ConvertAmount(DisplayArray(I).Amount)
                             ' Any Choice other than exactly "Credit" is shown in parentheses.
                             If DisplayArray(I).Choice <> "Credit" Then
-                                Graph1 = Graph2
-                                Graph2 = "(" + Graph1 + ")"
+                                Graph2 = "(" + Graph2 + ")"
                             End If
                             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - Graph2.Length * 2, OY)
                         Else                                    'if the order is by description i.e. alphabetically 
@@ -455,8 +446,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
                         If OrderIndex = 2 Then                  'if the order is by amount
                             Graph2 = ConvertAmount(DisplayArray(I).Amount)
                             If DisplayArray(I).Choice <> "Credit" Then
-                                Graph1 = Graph2
-                                Graph2 = "(" + Graph1 + ")"
+                                Graph2 = "(" + Graph2 + ")"
                             End If
                             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - Graph2.Length * 2, OY)
                         Else                                    'if the order is by description i.e. alphabetically 
@@ -570,8 +560,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 387)        'graph Last line
@@ -581,8 +570,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 347)         'graph(-ve) 2nd last line
@@ -592,8 +580,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 307)        'graph(-ve) last 3rd line
@@ -603,8 +590,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 267)        'graph(-ve) last 4th line
@@ -614,8 +600,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 227)       'graph(-ve) last 5th line
@@ -625,8 +610,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 187)       'graph(-ve) last 6th line
@@ -636,8 +620,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 147)       'graph(-ve) last 7th line
@@ -647,8 +630,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             Graph2 = Convert.ToString(L)
             If L < 0 Then
                 Graph2 = Graph2.Remove(0, 1)
-                Graph1 = Graph2
-                Graph2 = "(" + Graph1 + ")"
+                Graph2 = "(" + Graph2 + ")"
             End If
             I = Graph2.Length
             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 107)       'graph(+ve) last line
@@ -713,8 +695,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
                             Graph2 = ConvertAmount(DisplayArray(I).Amount)
 
                             If DisplayArray(I).Choice <> "Credit" Then
-                                Graph1 = Graph2
-                                Graph2 = "(" + Graph1 + ")"
+                                Graph2 = "(" + Graph2 + ")"
                             End If
                             e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - Graph2.Length * 2, OY)
 

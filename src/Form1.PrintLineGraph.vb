@@ -17,7 +17,6 @@ Partial Public Class Form1
     Private Sub PrintGraph3_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintGraph3.PrintPage
         Dim Cnt As Integer      ' counter for transaction lines
         Dim TempText As String
-        Dim Z As Integer
         Dim A As Integer        ' TempText length
         Dim P2 As Integer       ' to be x value for final balance
         Dim I As Integer        ' to be x value for an intermediate balance
@@ -26,12 +25,8 @@ Partial Public Class Form1
         Dim RisingPositive As Single    ' number of pixels up or down for each £
         Dim Lowest As Single    ' minimum £ value
         Dim Highest As Single   ' maximum £ value
-        Dim Range As Single     ' number of £ between lowest & highest
         Dim Num1 As Integer
-        Dim FirstY As Single    ' y value for starting point of current segment
         Dim SecondY As Single   ' y value for ending point of current segment
-        Dim Slope As Single     ' slope of current segment
-        Dim Point As Integer    ' used to store a y value for a point on current segment
         Dim Description As String   ' holds description for graph
         Dim LineBufferControl As Single
         Dim NoOfDots As Integer
@@ -39,15 +34,11 @@ Partial Public Class Form1
         Dim PrintLastTrans As Integer   ' last transaction line on this page
 
         Dim LineFromTable As Integer
-        Dim DateX As Integer
-        Dim DateY As Integer
         Dim Balance As Single
         Dim Zerox As Integer
         Dim FinalGraphT As Integer
         Dim YAfterTN1 As Single
-        Dim LineThickness As Single
         Dim Y1 As Single
-        Dim baseNegative As Integer
 
         ' ******************** end of dims
 
@@ -213,8 +204,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 ' 80 - 4 × length right-aligns the label against the tick marks at x 87, allowing
@@ -225,8 +215,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 347)
@@ -235,8 +224,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 307)
@@ -245,8 +233,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 267)
@@ -255,8 +242,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 227)
@@ -265,8 +251,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 187)
@@ -275,8 +260,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 147)
@@ -287,8 +271,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 107)
@@ -326,8 +309,7 @@ Partial Public Class Form1
                             ' Anything other than a "Credit" is put in brackets, in the same way
                             ' negative figures are shown on the axis.
                             If Not DisplayArray(Cnt).Choice = "Credit" Then
-                                Description = TempText
-                                TempText = "(" & Description & ")"
+                                TempText = "(" & TempText & ")"
                             End If
                             e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - (TempText.Length * 2), J)
                         Else
@@ -542,8 +524,7 @@ Partial Public Class Form1
                         ElseIf OrderIndex = 2 Then
                             TempText = ConvertAmount(DisplayArray(Cnt).Amount)
                             If Not DisplayArray(Cnt).Choice = "Credit" Then
-                                Description = TempText
-                                TempText = "(" & Description & ")"
+                                TempText = "(" & TempText & ")"
                             End If
                             e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - (TempText.Length * 2), J)
                         Else
@@ -684,8 +665,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 387)
@@ -694,8 +674,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 347)
@@ -704,8 +683,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 307)
@@ -714,8 +692,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 267)
@@ -724,8 +701,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 227)
@@ -734,8 +710,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 187)
@@ -744,8 +719,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 147)
@@ -754,8 +728,7 @@ Partial Public Class Form1
                 TempText = Convert.ToString(Num1)
                 If Num1 < 0 Then
                     TempText = TempText.Remove(0, 1)
-                    Description = TempText
-                    TempText = "(" & Description & ")"
+                    TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 107)
@@ -804,8 +777,7 @@ Partial Public Class Form1
                         ElseIf OrderIndex = 2 Then
                             TempText = ConvertAmount(DisplayArray(Cnt).Amount)
                             If Not DisplayArray(Cnt).Choice = "Credit" Then
-                                Description = TempText
-                                TempText = "(" & Description & ")"
+                                TempText = "(" & TempText & ")"
                             End If
                             e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - (TempText.Length * 2), J)
                         Else

@@ -19,12 +19,9 @@ Partial Public Class Form1
     Private Sub TurnOnSetUp()
 
         Try
-            Dim AppStartUp As String = RootFileDirectory
-
             ' The file name is joined straight onto RootFileDirectory, so that value must already
             ' end with a path separator.
-            AppStartUp = AppStartUp & "Display.cur"
-            VisualModeToggle.Cursor = New Cursor(AppStartUp)
+            VisualModeToggle.Cursor = New Cursor(RootFileDirectory & "Display.cur")
 
             AccountNames.Visible = True
             AccountNameTitle.Visible = True
@@ -658,15 +655,6 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Printer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Printer.Click
 
-        Dim StartPrint As Integer
-
-        'Sets the first row after the two headings have already been printed
-        If NoOfTransactions >= 15 Then
-            StartPrint = FirstTransactionRow
-        Else
-            StartPrint = FirstTransactionRow
-        End If
-
         Try
 
             If GraphIndex = 1 Then
@@ -677,13 +665,13 @@ Partial Public Class Form1
                 PrintGraph1.DefaultPageSettings.Landscape = False
                 ' PrintNextLine is reset before each print so page output starts from the first
                 ' transaction row.
-                PrintNextLine = StartPrint
+                PrintNextLine = FirstTransactionRow
                 PrintGraph1.Print()
 
             ElseIf GraphIndex = 2 Then
 
                 PrintGraph2.DefaultPageSettings = PrintPageSettings
-                PrintNextLine = StartPrint
+                PrintNextLine = FirstTransactionRow
                 ' Landscape is set after the assignment above, because that assignment replaces
                 ' the settings object.
                 PrintGraph2.DefaultPageSettings.Landscape = True
@@ -692,14 +680,14 @@ Partial Public Class Form1
             ElseIf GraphIndex = 3 Then
 
                 PrintGraph3.DefaultPageSettings = PrintPageSettings
-                PrintNextLine = StartPrint
+                PrintNextLine = FirstTransactionRow
                 PrintGraph3.DefaultPageSettings.Landscape = True
                 PrintGraph3.Print()
 
             Else
 
                 PrintGraph4.DefaultPageSettings = PrintPageSettings
-                PrintNextLine = StartPrint
+                PrintNextLine = FirstTransactionRow
                 PrintGraph4.DefaultPageSettings.Landscape = True
                 PrintGraph4.Print()
 

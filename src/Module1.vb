@@ -900,10 +900,8 @@ Module Module1
     ''' </summary>
     Public Function ConvertWeekNo(ByVal strWeekNo As String) As String
         'Conditional Direct Debits require the week number so a 1 needs to be converted to 01
-        Dim strLocalWeekNo As String
         If strWeekNo.Length = 1 Then
-            strLocalWeekNo = strWeekNo
-            ConvertWeekNo = "0" & strLocalWeekNo
+            ConvertWeekNo = "0" & strWeekNo
         Else
             ConvertWeekNo = strWeekNo
         End If
@@ -1043,9 +1041,7 @@ Module Module1
         If Day >= DayOfMonth Then
             Month = Convert.ToString(CDbl(Month) + 1)
             If Month.Length = 1 Then
-                Dim TempString As String
-                TempString = Month
-                Month = "0" & TempString
+                Month = "0" & Month
             End If
             ' Month 13 wraps to January of the next year.
             If Month = "13" Then
@@ -1057,9 +1053,7 @@ Module Module1
         Day = DayOfMonth
 
         If Day.Length = 1 Then
-            Dim TempString As String
-            TempString = Day
-            Day = "0" & TempString
+            Day = "0" & Day
         End If
 
         ' A day the target month lacks moves to the 1st of the following month: 31 in a 30-day
@@ -1115,35 +1109,25 @@ Module Module1
                 Month = "01"
                 Day = Convert.ToString(CDbl(Day) - 31)
                 If Day.Length = 1 Then
-                    Dim TempString As String
-                    TempString = Day
-                    Day = "0" & TempString
+                    Day = "0" & Day
                 End If
             ElseIf (CDbl(Day) > 31) And ((Month = "01") Or (Month = "03") Or (Month = "05") Or (Month = "07") Or (Month = "08") Or (Month = "10")) Then 'If next period is normally into a month that has 31 days, if it is into a month with 30 days then check later.
                 Month = Convert.ToString(CDbl(Month) + 1)
                 If Month.Length = 1 Then
-                    Dim TempString As String
-                    TempString = Month
-                    Month = "0" & TempString
+                    Month = "0" & Month
                 End If
                 Day = Convert.ToString(CDbl(Day) - 31)
                 If Day.Length = 1 Then
-                    Dim TempString As String
-                    TempString = Day
-                    Day = "0" & TempString
+                    Day = "0" & Day
                 End If
             ElseIf (CDbl(Day) > 30) And ((Month = "04") Or (Month = "06") Or (Month = "09") Or (Month = "11")) Then 'A month with only 30 days must be compensated for with a jump into the next month (+1 month)
                 Month = Convert.ToString(CDbl(Month) + 1)
                 If Month.Length = 1 Then
-                    Dim TempString As String
-                    TempString = Month
-                    Month = "0" & TempString
+                    Month = "0" & Month
                 End If
                 Day = Convert.ToString(CDbl(Day) - 30)
                 If Day.Length = 1 Then
-                    Dim TempString As String
-                    TempString = Day
-                    Day = "0" & TempString
+                    Day = "0" & Day
                 End If
             ElseIf (CDbl(Day) > 28) And (Month = "02") Then 'February with only 28 or 29 days must be compensated for with a jump into march (+1 month)
                 ' The same fixed leap years as ValidDate and AddMonth; all three must change
@@ -1154,26 +1138,20 @@ Module Module1
                         Month = "03"
                         Day = Convert.ToString(CDbl(Day) - 29)
                         If Day.Length = 1 Then
-                            Dim TempString As String
-                            TempString = Day
-                            Day = "0" & TempString
+                            Day = "0" & Day
                         End If
                     End If
                 Else
                     Month = "03"
                     Day = Convert.ToString(CDbl(Day) - 28)
                     If Day.Length = 1 Then
-                        Dim TempString As String
-                        TempString = Day
-                        Day = "0" & TempString
+                        Day = "0" & Day
                     End If
                 End If
             ElseIf Day.Length = 1 Then 'Switches incremented days of the month without leading 0 e.g. January 5th into January 05th
                 ' Adding 7 to day 1 or 2 gives a single digit (8 or 9), so it is padded to keep
                 ' the result 8 characters.
-                Dim TempString As String
-                TempString = Day
-                Day = "0" & TempString
+                Day = "0" & Day
             End If
         Next
 
