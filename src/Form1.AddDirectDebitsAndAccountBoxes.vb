@@ -35,7 +35,7 @@ Public Partial Class Form1
 		' strings compare in date order, which is what the plain string comparisons below rely on.
 		DateArraySearch = TodaysDateArray(6) & TodaysDateArray(7) & TodaysDateArray(8) & TodaysDateArray(9) & TodaysDateArray(0) & TodaysDateArray(1) & TodaysDateArray(3) & TodaysDateArray(4)
 		
-		For i = 0 To 19
+		For i = 0 To MaxDirectDebits - 1
 			' "0" sorts below any YYYYMMDD string, so the first matching transaction always
 			' replaces it. If it is still "0" after the scan, this payment has never been booked.
 			LastDDDateFound = "0"

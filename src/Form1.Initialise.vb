@@ -389,7 +389,7 @@ Partial Public Class Form1
         'Loads the names of the existing accounts.
         '------------------------------------------
 
-        For iCount = 0 To 9
+        For iCount = 0 To MaxAccounts - 1
 
             Try
                 ' Slot iCount 0 to 9 reads AccountFile1.dat to AccountFile10.dat.

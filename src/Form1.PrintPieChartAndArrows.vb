@@ -133,7 +133,7 @@ Partial Public Class Form1
                 Else
                     UpArrow.Visible = True
                 End If
-                If DDStartRow + 15 > 19 Then
+                If DDStartRow + ScreenSize > MaxDirectDebits - 1 Then
                     DownArrow.Visible = False
                 Else
                     DownArrow.Visible = True
@@ -174,7 +174,7 @@ Partial Public Class Form1
                 Else
                     UpArrow.Visible = True
                 End If
-                If DDStartRow + 15 > 19 Then
+                If DDStartRow + ScreenSize > MaxDirectDebits - 1 Then
                     DownArrow.Visible = False
                 Else
                     DownArrow.Visible = True

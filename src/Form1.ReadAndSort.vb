@@ -34,9 +34,9 @@ Partial Public Class Form1
             ActiveAccountName = ""
             ActiveOpeningBalance = 0
 
-            StartRow = 15
+            StartRow = ScreenSize
             FirstTransactionRow = StartRow
-            LastRow = 29
+            LastRow = MaxNewTransactions - 1
 
             G2StartColumn = FirstTransactionRow
             G3StartColumn = FirstTransactionRow
@@ -45,7 +45,7 @@ Partial Public Class Form1
             ' 19.
             ReDim TransactionArray(LastRow)
             ReDim DisplayArray(LastRow)
-            ReDim DirectDebitArray(19)
+            ReDim DirectDebitArray(MaxDirectDebits - 1)
 
             'Initialize Arrays
             For Index = 0 To LastRow
@@ -73,7 +73,7 @@ Partial Public Class Form1
                 DisplayArray(Index).Balance = ""
             Next Index
 
-            For Index = 0 To 19
+            For Index = 0 To MaxDirectDebits - 1
                 DirectDebitArray(Index).Description = ""
                 DirectDebitArray(Index).Choice = ""
                 DirectDebitArray(Index).Amount = ""
@@ -114,15 +114,15 @@ Partial Public Class Form1
                 ' StartRow to LastRow. With 20 transactions, LastRow = 49 and StartRow = 30,
                 ' filling rows 30 to 49. With 5, LastRow = 34 and StartRow = 20, so rows 20 to 24
                 ' are filled and rows 25 to 34 stay blank. With none, rows 15 to 29 are blank.
-                If NoOfTransactions >= 15 Then
-                    LastRow = NoOfTransactions + 30 - 1
-                    StartRow = 30
+                If NoOfTransactions >= ScreenSize Then
+                    LastRow = NoOfTransactions + MaxNewTransactions - 1
+                    StartRow = MaxNewTransactions
                 ElseIf NoOfTransactions > 0 Then 'Fill up with 15 slots regardless
-                    LastRow = NoOfTransactions + 30 - 1
-                    StartRow = LastRow - 15 + 1
+                    LastRow = NoOfTransactions + MaxNewTransactions - 1
+                    StartRow = LastRow - ScreenSize + 1
                 Else
-                    LastRow = 29
-                    StartRow = LastRow - 15 + 1
+                    LastRow = MaxNewTransactions - 1
+                    StartRow = LastRow - ScreenSize + 1
                 End If
 
                 FirstTransactionRow = StartRow
@@ -130,7 +130,7 @@ Partial Public Class Form1
                 G3StartColumn = FirstTransactionRow
                 ReDim TransactionArray(LastRow)
                 ReDim DisplayArray(LastRow)
-                ReDim DirectDebitArray(19)
+                ReDim DirectDebitArray(MaxDirectDebits - 1)
 
                 'Initialize Arrays
                 For Index = 0 To LastRow
@@ -158,7 +158,7 @@ Partial Public Class Form1
                     DisplayArray(Index).Balance = ""
                 Next Index
 
-                For Index = 0 To 19
+                For Index = 0 To MaxDirectDebits - 1
                     DirectDebitArray(Index).Description = ""
                     DirectDebitArray(Index).Choice = ""
                     DirectDebitArray(Index).Amount = ""

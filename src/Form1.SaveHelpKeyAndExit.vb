@@ -49,7 +49,7 @@ Partial Public Class Form1
                         TempString = Accounts(ActiveAccountNo).OpeningBalance
                         ' Takes the lowest free slot of the ten; once AccountFound is set, later
                         ' free slots are ignored.
-                        For TempCount = 0 To 9
+                        For TempCount = 0 To MaxAccounts - 1
                             If (AccountFound = False) And (Accounts(TempCount).Exists = False) Then
                                 ActiveAccountNo = TempCount
                                 AccountFound = True
@@ -84,7 +84,7 @@ Partial Public Class Form1
                         Dim TempCount As Integer = 0
                         ' The counter moves one past the matching slot before the loop ends, so
                         ' the slot is TempCount - 1.
-                        Do Until (TempCount > 9) Or (NameFound = True)
+                        Do Until (TempCount > MaxAccounts - 1) Or (NameFound = True)
                             If ActiveAccountName = Accounts(TempCount).Name Then
                                 NameFound = True
                             End If
@@ -107,7 +107,7 @@ Partial Public Class Form1
                         ' The lowest remaining slot becomes active; with no accounts left,
                         ' ActiveAccountNo keeps the removed slot.
                         If NoOfAccounts > 0 Then
-                            For TempCount = 0 To 9
+                            For TempCount = 0 To MaxAccounts - 1
                                 If (AccountFound = False) And (Accounts(TempCount).Exists = True) Then
                                     ActiveAccountNo = TempCount
                                     AccountToggle.Text = Accounts(ActiveAccountNo).Name
@@ -134,7 +134,7 @@ Partial Public Class Form1
                         FileOpen(1, AccountFileName, OpenMode.Output)
                         Record = "1," & Accounts(ActiveAccountNo).Name & "," & ConvertAmount(Accounts(ActiveAccountNo).OpeningBalance) & ","
                         WriteLine(1, EncryptString(Record))
-                        For TempCount = 0 To 19
+                        For TempCount = 0 To MaxDirectDebits - 1
                             ' Rows with no description, or marked "y" as deleted, are left out of
                             ' the file, which is how deletions take effect.
                             If (DirectDebitArray(TempCount).Description <> "") And (DirectDebitArray(TempCount).Deleted <> "y") Then

@@ -39,7 +39,7 @@ Partial Public Class Form1
 
             ' The account search elsewhere loops over slots 0 to 9, so a new account can only be
             ' offered while fewer than ten exist.
-            If NoOfAccounts < 10 Then
+            If NoOfAccounts < MaxAccounts Then
                 NewAccountBox.Visible = True
                 NewTitle.Visible = True
             End If
@@ -194,7 +194,7 @@ Partial Public Class Form1
 
                 ' The down arrow is hidden once DDStartRow + 15 passes the last slot, 19, as the
                 ' arrow handlers do.
-                If DDStartRow + 15 > 19 Then
+                If DDStartRow + ScreenSize > MaxDirectDebits - 1 Then
                     DownArrow.Visible = False
                 Else
                     DownArrow.Visible = True
@@ -497,7 +497,7 @@ Partial Public Class Form1
                 ' All ten slots are searched and the last match wins, so duplicate names select
                 ' the higher slot. If nothing matches, ActiveAccountNo keeps its old value and the
                 ' check below catches the typed text.
-                For AccountsIndex = 0 To 9
+                For AccountsIndex = 0 To MaxAccounts - 1
                     If Accounts(AccountsIndex).Name = AccountToggle.Text Then
                         ActiveAccountNo = AccountsIndex
                     End If

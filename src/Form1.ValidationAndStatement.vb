@@ -150,7 +150,7 @@ Partial Public Class Form1
                         Else
                             ' i is still 0 here from its declaration, because Visual Basic starts
                             ' Integer locals at zero.
-                            While i <= 9 And FaultFound = False
+                            While i <= MaxAccounts - 1 And FaultFound = False
                                 'Compare the description with all other descriptions
                                 If ActiveAccountName = Accounts(i).Name And i <> ActiveAccountNo Then
                                     MsgBox("An account with this description already exists.")
@@ -176,7 +176,7 @@ Partial Public Class Form1
                                     FaultFound = True
                                 Else
                                     i = 0
-                                    While i <= 9 And FaultFound = False
+                                    While i <= MaxAccounts - 1 And FaultFound = False
                                         'Compare the description with all other descriptions
                                         'Checking for new account descriptions
                                         If ActiveAccountName = Accounts(i).Name And i <> ActiveAccountNo Then
@@ -203,7 +203,7 @@ Partial Public Class Form1
                                     i = 0
                                     'Scroll through the existing account descriptions
                                     'If the name exists then the account is valid
-                                    While i <= 9 And AccountExists = False
+                                    While i <= MaxAccounts - 1 And AccountExists = False
                                         'Compare the description with all other descriptions
                                         If ActiveAccountName = Accounts(i).Name Then
                                             AccountExists = True
@@ -231,7 +231,7 @@ Partial Public Class Form1
             i = 0
             ' The loop ends at the first faulty direct debit, so later rows stay unchecked until
             ' it is corrected.
-            While i <= 19 And FaultFound = False
+            While i <= MaxDirectDebits - 1 And FaultFound = False
                 If Not DirectDebitArray(i).Deleted = "y" Then
                     ' This message needs Amount, Choice, DayNo and WeekNo all filled. Such a row
                     ' would also break the one-schedule rule below, but this message is shown
@@ -255,7 +255,7 @@ Partial Public Class Form1
                             Dim j As Integer
                             'Check Description
                             j = 0
-                            While j <= 19 And FaultFound = False
+                            While j <= MaxDirectDebits - 1 And FaultFound = False
                                 ' This compares against the other rows not marked deleted, as
                                 ' those are left out of the file. Blank descriptions never count
                                 ' as duplicates.
