@@ -7,8 +7,9 @@ Public Partial Class Form1
 		Dim DirectDebitCount As Integer
 		Dim LastDDDateFound As String
 		Dim DDYYYYMMDD As String
-		Dim DateArraySearch As String
-		Dim CurrentDDDateArraySearch As String
+		Dim TodaysDate As String
+		Dim CurrentDDMonth As String
+		Dim NextDDMonth As String
 		Dim NumberOfZeroDescriptions As Integer
 		Dim i As Integer
 		Dim x As Integer
@@ -33,7 +34,7 @@ Public Partial Class Form1
 		TodaysDateArray = DateString
 		' This rebuilds today as YYYYMMDD, so MM-DD-YYYY becomes YYYYMMDD. Fixed-width digit
 		' strings compare in date order, which is what the plain string comparisons below rely on.
-		DateArraySearch = TodaysDateArray(6) & TodaysDateArray(7) & TodaysDateArray(8) & TodaysDateArray(9) & TodaysDateArray(0) & TodaysDateArray(1) & TodaysDateArray(3) & TodaysDateArray(4)
+		TodaysDate = TodaysDateArray(6) & TodaysDateArray(7) & TodaysDateArray(8) & TodaysDateArray(9) & TodaysDateArray(0) & TodaysDateArray(1) & TodaysDateArray(3) & TodaysDateArray(4)
 		
 		For i = 0 To MaxDirectDebits - 1
 			' "0" sorts below any YYYYMMDD string, so the first matching transaction always
@@ -50,7 +51,7 @@ Public Partial Class Form1
 				If Not LastDDDateFound = "0" Then
 					' A latest booking later than today means the payment is already booked ahead,
 					' so nothing is added for it.
-					If LastDDDateFound <= DateArraySearch Then
+					If LastDDDateFound <= TodaysDate Then
 						
 						x = FindNextSlot
 						' "m" means monthly and is dated by AddMonth. Any other period is stepped
@@ -92,7 +93,7 @@ Public Partial Class Form1
 								TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, LastDDDateFound)
 								' If stepping from the last booking does not land after today, the
 								' date is stepped from today instead, before it is split.
-								If TransactionArray(x).DateYYYYMMDD <= DateArraySearch Then TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, DateArraySearch)
+								If TransactionArray(x).DateYYYYMMDD <= TodaysDate Then TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, TodaysDate)
 								TransactionDateArray = TransactionArray(x).DateYYYYMMDD
 								TransactionArray(x).DateYear = TransactionDateArray(0) & TransactionDateArray(1) & TransactionDateArray(2) & TransactionDateArray(3)
 								TransactionArray(x).DateMonth = MonthArray(CInt(TransactionDateArray(4) & TransactionDateArray(5)))
@@ -112,24 +113,23 @@ Public Partial Class Form1
 								TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, LastDDDateFound)
 								' The re-anchor comes before the date is split into year, month
 								' and day, so those parts match the stored date.
-								If TransactionArray(x).DateYYYYMMDD <= DateArraySearch Then TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, DateArraySearch)
+								If TransactionArray(x).DateYYYYMMDD <= TodaysDate Then TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, TodaysDate)
 								TransactionDateArray = TransactionArray(x).DateYYYYMMDD
 								TransactionArray(x).DateYear = TransactionDateArray(0) & TransactionDateArray(1) & TransactionDateArray(2) & TransactionDateArray(3)
 								TransactionArray(x).DateMonth = MonthArray(CInt(TransactionDateArray(4) & TransactionDateArray(5)))
 								TransactionArray(x).DateDay = DayArray(CInt(TransactionDateArray(6) & TransactionDateArray(7)))
-								' From here LastDDDateFound holds only a two-digit month, not a
-								' full date. The loop compares the month of the next step with the
+								' The loop compares the month of the next step, NextDDMonth, with the
 								' month of this booking.
-								CurrentDDDateArraySearch = CStr(TransactionDateArray(4)) & CStr(TransactionDateArray(5))
+								CurrentDDMonth = CStr(TransactionDateArray(4)) & CStr(TransactionDateArray(5))
 								
 								DDYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, TransactionArray(x).DateYYYYMMDD)
 								TransactionDateArray = DDYYYYMMDD
-								LastDDDateFound = CStr(TransactionDateArray(4)) & CStr(TransactionDateArray(5))
+								NextDDMonth = CStr(TransactionDateArray(4)) & CStr(TransactionDateArray(5))
 								
 								' Each pass books the pending date and computes the next one. The
 								' loop stops when a step moves into another month. Each pass takes
 								' a further slot from FindNextSlot.
-								Do While CurrentDDDateArraySearch = LastDDDateFound
+								Do While CurrentDDMonth = NextDDMonth
 									
 									x = FindNextSlot
 									TransactionArray(x).Description = DirectDebitArray(i).Description
@@ -149,7 +149,7 @@ Public Partial Class Form1
 									
 									DDYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, TransactionArray(x).DateYYYYMMDD)
 									TransactionDateArray = DDYYYYMMDD
-									LastDDDateFound = CStr(TransactionDateArray(4)) & CStr(TransactionDateArray(5))
+									NextDDMonth = CStr(TransactionDateArray(4)) & CStr(TransactionDateArray(5))
 								Loop 
 							End If
 						End If
@@ -184,7 +184,7 @@ Public Partial Class Form1
 							Else
 								TransactionArray(x).Choice = "Debit"
 							End If
-							TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, DateArraySearch)
+							TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, TodaysDate)
 							TransactionDateArray = TransactionArray(x).DateYYYYMMDD
 							TransactionArray(x).DateYear = TransactionDateArray(0) & TransactionDateArray(1) & TransactionDateArray(2) & TransactionDateArray(3)
 							TransactionArray(x).DateMonth = MonthArray(CInt(TransactionDateArray(4) & TransactionDateArray(5)))
@@ -199,17 +199,17 @@ Public Partial Class Form1
 							Else
 								TransactionArray(x).Choice = "Debit"
 							End If
-							TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, DateArraySearch)
+							TransactionArray(x).DateYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, TodaysDate)
 							TransactionDateArray = TransactionArray(x).DateYYYYMMDD
 							TransactionArray(x).DateYear = TransactionDateArray(0) & TransactionDateArray(1) & TransactionDateArray(2) & TransactionDateArray(3)
 							TransactionArray(x).DateMonth = MonthArray(CInt(TransactionDateArray(4) & TransactionDateArray(5)))
 							TransactionArray(x).DateDay = DayArray(CInt(TransactionDateArray(6) & TransactionDateArray(7)))
-							CurrentDDDateArraySearch = CStr(TransactionDateArray(4)) & CStr(TransactionDateArray(5))
+							CurrentDDMonth = CStr(TransactionDateArray(4)) & CStr(TransactionDateArray(5))
 							DDYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, TransactionArray(x).DateYYYYMMDD)
 							TransactionDateArray = DDYYYYMMDD
-							LastDDDateFound = CStr(TransactionDateArray(4)) & CStr(TransactionDateArray(5))
+							NextDDMonth = CStr(TransactionDateArray(4)) & CStr(TransactionDateArray(5))
 							
-							Do While CurrentDDDateArraySearch = LastDDDateFound
+							Do While CurrentDDMonth = NextDDMonth
 								
 								x = FindNextSlot
 								TransactionArray(x).Description = DirectDebitArray(i).Description
@@ -228,7 +228,7 @@ Public Partial Class Form1
 								TransactionArray(x).DateDay = DayArray(CInt(TransactionDateArray(6) & TransactionDateArray(7)))
 								DDYYYYMMDD = AddWeeks(DirectDebitArray(i).DayWeekNo, TransactionArray(x).DateYYYYMMDD)
 								TransactionDateArray = DDYYYYMMDD
-								LastDDDateFound = CStr(TransactionDateArray(4)) & CStr(TransactionDateArray(5))
+								NextDDMonth = CStr(TransactionDateArray(4)) & CStr(TransactionDateArray(5))
 							Loop 
 						End If
 					End If

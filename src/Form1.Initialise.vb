@@ -26,12 +26,12 @@ Partial Public Class Form1
     Private Sub Initialise()
         'Initialises the Money Tracker program ready for processing.
 
-        Dim Day_Len As Integer
+        Dim DotLocation As Integer
         Dim iCount As Integer
-        Dim Month_Len As Integer
-        Dim Choice_Len As Integer
-        Dim Choice As String
-        Dim Month As Char
+        Dim CommaLocation As Integer
+        Dim NameLength As Integer
+        Dim AccountName As String
+        Dim RecordType As Char
         Dim Account As String
         Dim WeeksArray(52) As String
         Dim YearsArray(25) As String
@@ -85,8 +85,8 @@ Partial Public Class Form1
         ' installed, leaves PrinterInstalled False.
         Try
             Dim TestPrint As New PrintDocument
-            Dim PI As String = TestPrint.PrinterSettings.PrinterName
-            TestPrint.PrinterSettings.PrinterName = PI
+            Dim PrinterName As String = TestPrint.PrinterSettings.PrinterName
+            TestPrint.PrinterSettings.PrinterName = PrinterName
             If TestPrint.PrinterSettings.IsValid = True Then
                 PrinterInstalled = True
             Else
@@ -327,11 +327,11 @@ Partial Public Class Form1
             'Extract access counter from Account file.
             '-----------------------------------------
 
-            Day_Len = Account.IndexOf(".")
-            Day_Len = Day_Len + 1
-            Account = Account.Remove(0, Day_Len)
-            Day_Len = Account.IndexOf(".")
-            Account = Account.Remove(Day_Len, Account.Length - Day_Len)
+            DotLocation = Account.IndexOf(".")
+            DotLocation = DotLocation + 1
+            Account = Account.Remove(0, DotLocation)
+            DotLocation = Account.IndexOf(".")
+            Account = Account.Remove(DotLocation, Account.Length - DotLocation)
 
 
             ' These flags are reset before the branch, so a licensed copy always leaves
@@ -403,20 +403,20 @@ Partial Public Class Form1
                 Account = Account.Remove(Len(Account) - 1, 1)
                 ' Converting the string to Char keeps only its first character. An account slot is
                 ' in use only when that character is "1".
-                Month = CType(Account, Char)
+                RecordType = CType(Account, Char)
 
-                If Month = "1" Then
+                If RecordType = "1" Then
 
                     ' The account name is the text between the first and second commas. For
                     ' "1,Savings,100.00" the name is "Savings". A line with no second comma
                     ' throws, and the Catch marks the slot as not existing.
-                    Choice = Account
-                    Month_Len = Choice.IndexOf(",")
-                    Month_Len = Month_Len + 1
-                    Choice = Choice.Remove(0, Month_Len)
-                    Choice_Len = Choice.IndexOf(",")
-                    Choice = Choice.Remove(Choice_Len, Choice.Length - Choice_Len)
-                    Accounts(iCount).Name = Choice
+                    AccountName = Account
+                    CommaLocation = AccountName.IndexOf(",")
+                    CommaLocation = CommaLocation + 1
+                    AccountName = AccountName.Remove(0, CommaLocation)
+                    NameLength = AccountName.IndexOf(",")
+                    AccountName = AccountName.Remove(NameLength, AccountName.Length - NameLength)
+                    Accounts(iCount).Name = AccountName
                     Accounts(iCount).Exists = True
 
                     ' Names are added to AccountToggle in slot order, skipping empty slots. After

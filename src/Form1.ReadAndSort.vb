@@ -363,7 +363,7 @@ Partial Public Class Form1
         Dim Index As Integer
         Dim TempBalance As Single
         Dim RowIndex As Integer
-        Dim SortedRow As Integer
+        Dim BalanceInCents As Integer
         Dim TransactionDay As System.Char()
         Dim ArrayIndex As Integer
         Dim StringArray As String()
@@ -527,11 +527,11 @@ Partial Public Class Form1
                     Else
                         TempBalance = TempBalance - CDbl(DisplayArray(RowIndex).Amount)
                     End If
-                    ' SortedRow is reused to hold the balance in cents. This rounds to two
+                    ' BalanceInCents holds the balance in cents. This rounds to two
                     ' decimals at every step, so 3.14159 becomes 314 cents, then 3.14. CInt rounds
                     ' halves to the nearest even number.
-                    SortedRow = CInt(TempBalance * 100)
-                    TempBalance = SortedRow / 100
+                    BalanceInCents = CInt(TempBalance * 100)
+                    TempBalance = BalanceInCents / 100
                     DisplayArray(RowIndex).Balance = ConvertAmount(Convert.ToString(TempBalance))
                 End If
             Next RowIndex

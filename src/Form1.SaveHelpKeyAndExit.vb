@@ -42,11 +42,11 @@ Partial Public Class Form1
                     Try
                         Dim Record As String
                         Dim TempCount As Integer
-                        Dim TempString As String
+                        Dim TypedBalance As String
                         Dim AccountFound As Boolean = False
                         ' The typed balance is held in the open account's slot; it goes with the
                         ' new account.
-                        TempString = Accounts(ActiveAccountNo).OpeningBalance
+                        TypedBalance = Accounts(ActiveAccountNo).OpeningBalance
                         ' Takes the lowest free slot of the ten; once AccountFound is set, later
                         ' free slots are ignored.
                         For TempCount = 0 To MaxAccounts - 1
@@ -56,7 +56,7 @@ Partial Public Class Form1
                             End If
                         Next
                         Accounts(ActiveAccountNo).Name = ActiveAccountName
-                        Accounts(ActiveAccountNo).OpeningBalance = TempString
+                        Accounts(ActiveAccountNo).OpeningBalance = TypedBalance
                         Accounts(ActiveAccountNo).NewAccount = False
                         Accounts(ActiveAccountNo).RemoveAccount = False
                         Accounts(ActiveAccountNo).Exists = True
@@ -121,12 +121,12 @@ Partial Public Class Form1
 
                 Else
                     Try
-                        Dim TempString As String
+                        Dim OldName As String
                         Dim Record As String
                         Dim TempCount As Integer
                         ' The old name is kept so the account list can be updated if the save
                         ' renames the account.
-                        TempString = Accounts(ActiveAccountNo).Name
+                        OldName = Accounts(ActiveAccountNo).Name
                         Accounts(ActiveAccountNo).Name = ActiveAccountName
                         AccountFileName = RootFileDirectory & "AccountFile" & Convert.ToString(ActiveAccountNo + 1) & ".dat"
                         ' The whole file is rewritten in order: the type 1 header, then type 2
@@ -163,8 +163,8 @@ Partial Public Class Form1
                         Next
                         FileClose(1)
                         ' The list entry is replaced only when the name has changed.
-                        If Accounts(ActiveAccountNo).Name <> TempString Then
-                            AccountToggle.Items.Remove(TempString)
+                        If Accounts(ActiveAccountNo).Name <> OldName Then
+                            AccountToggle.Items.Remove(OldName)
                             AccountToggle.Items.Add(Accounts(ActiveAccountNo).Name)
                             AccountToggle.Text = Accounts(ActiveAccountNo).Name
                         End If

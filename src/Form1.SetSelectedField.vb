@@ -13,8 +13,8 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
     Private Sub SetSelectedField(ByVal SelectedField As String)
 
         Dim TempString As String
+        Dim FieldType As String
         Dim ArrayType As String
-        Dim ArrayFieldType As String
         ' The index stays as text and is converted with CInt at each comparison. A bad index
         ' therefore throws on the first comparison of whichever branch runs.
         Dim TempCount As String
@@ -22,14 +22,14 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
         TempString = SelectedField
         ' Removing everything after index 0 keeps only the first character, so "2t12" gives "2".
         ' An empty SelectedField throws here because the count to remove becomes -1.
-        ArrayType = TempString.Remove(1, TempString.Length - 1)
+        FieldType = TempString.Remove(1, TempString.Length - 1)
 
         TempString = SelectedField
         TempString = TempString.Remove(0, 1)
         ' After the first character is dropped, keeping one character leaves the second character
         ' of the code, so "2t12" gives "t". A one-character code leaves an empty string here, and
         ' Remove(1, -1) then throws.
-        ArrayFieldType = TempString.Remove(1, TempString.Length - 1)
+        ArrayType = TempString.Remove(1, TempString.Length - 1)
 
         ' TempString was shortened when the list letter was sliced out, so it is reloaded from
         ' SelectedField before the index is cut from the full code.
@@ -41,13 +41,13 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
 
 
         ' The four list checks are separate If blocks, but at most one can run because
-        ' ArrayFieldType is a single character. A list letter other than t, d, c or s leaves focus
+        ' ArrayType is a single character. A list letter other than t, d, c or s leaves focus
         ' where it was.
-        If ArrayFieldType = "t" Then ' transaction array.
-            ' ArrayType is a String compared with a number, so VB converts it to a number before
+        If ArrayType = "t" Then ' transaction array.
+            ' FieldType is a String compared with a number, so VB converts it to a number before
             ' comparing. A first character that is not a digit throws InvalidCastException here.
             ' It does not fall through to the year branch.
-            If ArrayType = 1 Then
+            If FieldType = 1 Then
                 ' Rows are tried from 1 to 15, comparing each row's text after StripSpaces with
                 ' the stored Description. The first match wins, so when two rows hold the same
                 ' text the lower-numbered row is selected. CInt(TempCount) must be a valid index
@@ -85,7 +85,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 Else
                     Description15.Select()
                 End If
-            ElseIf ArrayType = 2 Then
+            ElseIf FieldType = 2 Then
                 ' Same first-match order and row-15 fallback as the description rows, compared
                 ' against Amount.
                 If StripSpaces(Amount1.Text) = TransactionArray(CInt(TempCount)).Amount Then
@@ -121,7 +121,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 Else
                     Amount15.Select()
                 End If
-            ElseIf ArrayType = 3 Then
+            ElseIf FieldType = 3 Then
                 ' Same first-match order and row-15 fallback, compared against Choice.
                 If StripSpaces(Choice1.Text) = TransactionArray(CInt(TempCount)).Choice Then
                     Choice1.Select()
@@ -156,7 +156,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 Else
                     Choice15.Select()
                 End If
-            ElseIf ArrayType = 4 Then
+            ElseIf FieldType = 4 Then
                 ' Same first-match order and row-15 fallback, compared against DateDay.
                 If StripSpaces(Day1.Text) = TransactionArray(CInt(TempCount)).DateDay Then
                     Day1.Select()
@@ -191,7 +191,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 Else
                     Day15.Select()
                 End If
-            ElseIf ArrayType = 5 Then
+            ElseIf FieldType = 5 Then
                 ' Same first-match order and row-15 fallback, compared against DateMonth.
                 If StripSpaces(Month1.Text) = TransactionArray(CInt(TempCount)).DateMonth Then
                     Month1.Select()
@@ -267,8 +267,8 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
 
         ' Direct debits reuse the same Description, Amount and Choice rows as transactions. Here
         ' they are compared against DirectDebitArray, with CInt(TempCount) as the index.
-        If ArrayFieldType = "d" Then ' direct debit array.
-            If ArrayType = 1 Then
+        If ArrayType = "d" Then ' direct debit array.
+            If FieldType = 1 Then
                 If StripSpaces(Description1.Text) = DirectDebitArray(CInt(TempCount)).Description Then
                     Description1.Select()
                 ElseIf StripSpaces(Description2.Text) = DirectDebitArray(CInt(TempCount)).Description Then
@@ -302,7 +302,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 Else
                     Description15.Select()
                 End If
-            ElseIf ArrayType = 2 Then
+            ElseIf FieldType = 2 Then
                 If StripSpaces(Amount1.Text) = DirectDebitArray(CInt(TempCount)).Amount Then
                     Amount1.Select()
                 ElseIf StripSpaces(Amount2.Text) = DirectDebitArray(CInt(TempCount)).Amount Then
@@ -336,7 +336,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 Else
                     Amount15.Select()
                 End If
-            ElseIf ArrayType = 3 Then
+            ElseIf FieldType = 3 Then
                 If StripSpaces(Choice1.Text) = DirectDebitArray(CInt(TempCount)).Choice Then
                     Choice1.Select()
                 ElseIf StripSpaces(Choice2.Text) = DirectDebitArray(CInt(TempCount)).Choice Then
@@ -370,7 +370,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 Else
                     Choice15.Select()
                 End If
-            ElseIf ArrayType = 7 Then
+            ElseIf FieldType = 7 Then
                 ' Field kind 7 compares DayNo against the Days rows. Kinds 4, 5 and 6 have no
                 ' direct debit branch of their own and go to the Weeks rows below.
                 If StripSpaces(Days1.Text) = DirectDebitArray(CInt(TempCount)).DayNo Then
@@ -447,10 +447,10 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
 
         ' The categories list has no rows to search, so the entry index is ignored and only the
         ' field kind decides the target.
-        If ArrayFieldType = "c" Then ' categories array.
+        If ArrayType = "c" Then ' categories array.
             ' Kind 1 selects AccountNames and any other numeric kind selects OpeningBalances. A
             ' non-digit kind still throws on this comparison.
-            If ArrayType = 1 Then
+            If FieldType = 1 Then
                 AccountNames.Select()
             Else
                 OpeningBalances.Select()
@@ -458,9 +458,9 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
         End If
 
         ' The settings list has a single target, so neither the field kind nor the entry index is
-        ' read. For this list the first character need not be a digit, because ArrayType is never
+        ' read. For this list the first character need not be a digit, because FieldType is never
         ' compared.
-        If ArrayFieldType = "s" Then ' settings array.
+        If ArrayType = "s" Then ' settings array.
             OrderToggle.Select()
         End If
 

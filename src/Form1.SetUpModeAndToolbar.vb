@@ -383,18 +383,18 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub ClearChart()
 
-        Dim PenBlack As New SolidBrush(Color.Black)
-        Dim PenBlue As New SolidBrush(Color.DarkSalmon)
+        Dim BlackBrush As New SolidBrush(Color.Black)
+        Dim SalmonBrush As New SolidBrush(Color.DarkSalmon)
         GraphicsChart.Clear(Color.DarkSalmon)
-        GraphicsChart.FillRectangle(PenBlue, 56, 72, 800, 356)
+        GraphicsChart.FillRectangle(SalmonBrush, 56, 72, 800, 356)
 
         'Draw the edges of the graph
-        GraphicsChart.FillRectangle(PenBlack, 24, 40, 2, 428)
-        GraphicsChart.FillRectangle(PenBlack, 24, 40, 864, 2)
-        GraphicsChart.FillRectangle(PenBlack, 888, 40, 2, 428)
-        GraphicsChart.FillRectangle(PenBlack, 24, 468, 866, 2)
-        PenBlack.Dispose()
-        PenBlue.Dispose()
+        GraphicsChart.FillRectangle(BlackBrush, 24, 40, 2, 428)
+        GraphicsChart.FillRectangle(BlackBrush, 24, 40, 864, 2)
+        GraphicsChart.FillRectangle(BlackBrush, 888, 40, 2, 428)
+        GraphicsChart.FillRectangle(BlackBrush, 24, 468, 866, 2)
+        BlackBrush.Dispose()
+        SalmonBrush.Dispose()
 
     End Sub
     ''' <summary>

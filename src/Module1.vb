@@ -268,7 +268,7 @@ Module Module1
         Dim strBeforeDecimalPoint As String
         Dim TempAmount As Single
         Dim i As Integer
-        Dim strMinusSign As String
+        Dim FormattedAmount As String
         Dim Neg As Boolean
 
         'Assign amount to working variable
@@ -374,19 +374,19 @@ Module Module1
         Result = ""
 
         If Neg = True Then
-            strMinusSign = "(" & strBeforeDecimalPoint & "." & strAfterDecimalPoint & ")"
+            FormattedAmount = "(" & strBeforeDecimalPoint & "." & strAfterDecimalPoint & ")"
         Else
-            strMinusSign = strBeforeDecimalPoint & "." & strAfterDecimalPoint
+            FormattedAmount = strBeforeDecimalPoint & "." & strAfterDecimalPoint
         End If
 
         'Prefix with spaces until fixed length string e.g. fixed length of 12
-        If strMinusSign.Length < 12 Then
-            For i = 1 To (12 - strMinusSign.Length)
+        If FormattedAmount.Length < 12 Then
+            For i = 1 To (12 - FormattedAmount.Length)
                 Result = Result & "  "
             Next
         End If
 
-        Result = Result & strMinusSign
+        Result = Result & FormattedAmount
 
         'Return the amount
         Return Result
@@ -915,27 +915,27 @@ Module Module1
     Public Function CalculateNoOfActualDD() As Integer
         'When first entering the add transaction screen or first logoing into the program, calculates the number
         'of direct debits that need to be taken out since the last time the attached direct debit file was used
-        Dim Date1Month As String
-        Dim Date2 As String
+        Dim NextMonth As String
+        Dim LastDDDateFound As String
         Dim NextDate As String
-        Dim Date1Year As String
+        Dim FirstMonth As String
         Dim DateArray(7) As Char
         Dim CurrentDate(9) As Char
         CurrentDate = DateString
-        'Initiate Date1 to the current system date in format YYYYMMDD
-        Dim Date1 As String
+        'Initiate TodaysDate to the current system date in format YYYYMMDD
+        Dim TodaysDate As String
         ' DateString gives the system date as MM-dd-yyyy, so characters 6-9, 0-1 and 3-4 rebuild
         ' it as YYYYMMDD. For example, 03-15-2001 becomes 20010315.
-        Date1 = CurrentDate(6) & CurrentDate(7) & CurrentDate(8) & CurrentDate(9) & CurrentDate(0) & CurrentDate(1) & CurrentDate(3) & CurrentDate(4)
+        TodaysDate = CurrentDate(6) & CurrentDate(7) & CurrentDate(8) & CurrentDate(9) & CurrentDate(0) & CurrentDate(1) & CurrentDate(3) & CurrentDate(4)
         Dim x As Integer
         Dim y As Integer
         Dim CalculatedNo As Integer
 
         CalculatedNo = 0
         For x = 0 To (MaxDirectDebits - 1)
-            ' Date2 starts as "0", which sorts below any YYYYMMDD text, so it stays "0" only when
-            ' no transaction matches.
-            Date2 = "0"
+            ' LastDDDateFound starts as "0", which sorts below any YYYYMMDD text, so it stays "0"
+            ' only when no transaction matches.
+            LastDDDateFound = "0"
             'Continue if the code hasnt come across an deleted transaction (direct debit description = "")
             If DirectDebitArray(x).Description <> "" Then
                 'Only look at records in the transaction file with a dd description matching this one and with a greater date then the exisiting DD.
@@ -943,16 +943,16 @@ Module Module1
                 For y = 0 To LastRow
                     ' Matching is on the exact description text. The string comparison follows
                     ' date order only because both sides are 8-digit YYYYMMDD.
-                    If (DirectDebitArray(x).Description = TransactionArray(y).Description) And (TransactionArray(y).DateYYYYMMDD > Date2) Then
-                        Date2 = TransactionArray(y).DateYYYYMMDD
+                    If (DirectDebitArray(x).Description = TransactionArray(y).Description) And (TransactionArray(y).DateYYYYMMDD > LastDDDateFound) Then
+                        LastDDDateFound = TransactionArray(y).DateYYYYMMDD
                     End If
                 Next
-                'If the date2 is not "0" then a traceable transaction has been found, so check its date is not after the current system date.
-                If Date2 <> "0" Then
+                'If LastDDDateFound is not "0" then a traceable transaction has been found, so check its date is not after the current system date.
+                If LastDDDateFound <> "0" Then
                     ' A direct debit adds nothing only when its latest matching transaction is
                     ' dated after today. In every other case it is counted the same way as in the
                     ' no-match branch below.
-                    If Date2 <= Date1 Then
+                    If LastDDDateFound <= TodaysDate Then
                         'If the frequency of payment is monthly then increment the number of actual transactions by 1 field to be filled in
                         If DirectDebitArray(x).Period = "m" Then
                             CalculatedNo = CalculatedNo + 1
@@ -962,26 +962,26 @@ Module Module1
                         Else
                             'If it is a weekly conditional directdebit then the code must calculate how many weeks fall in the month.
                             'Call the function add weeks to get the next date after the current date
-                            NextDate = AddWeeks(DirectDebitArray(x).DayWeekNo, Date1)
+                            NextDate = AddWeeks(DirectDebitArray(x).DayWeekNo, TodaysDate)
                             ' Counts each date one step apart, from the first step after today,
                             ' until the month changes. For example, a step of 1 week from 20010305
                             ' gives 20010312, 20010319 and 20010326, so 3; 20010402 ends the loop.
                             ' A step of 0 would never change the month, so DayWeekNo must be at
                             ' least 1.
                             CalculatedNo = CalculatedNo + 1
-                            'State Date1Year is the month number of the next date
+                            'State FirstMonth is the month number of the next date
                             DateArray = NextDate
-                            Date1Year = DateArray(4) & DateArray(5)
+                            FirstMonth = DateArray(4) & DateArray(5)
                             'Create the next date that is the given weeks after the additable date
                             NextDate = AddWeeks(DirectDebitArray(x).DayWeekNo, NextDate)
                             'The month of the calculated date MUST match for the loop to continue
                             DateArray = NextDate
-                            Date1Month = DateArray(4) & DateArray(5)
-                            Do Until Date1Month <> Date1Year
+                            NextMonth = DateArray(4) & DateArray(5)
+                            Do Until NextMonth <> FirstMonth
                                 CalculatedNo = CalculatedNo + 1
                                 NextDate = AddWeeks(DirectDebitArray(x).DayWeekNo, NextDate)
                                 DateArray = NextDate
-                                Date1Month = DateArray(4) & DateArray(5)
+                                NextMonth = DateArray(4) & DateArray(5)
                             Loop
                         End If
                     End If
@@ -990,21 +990,21 @@ Module Module1
                 ElseIf DirectDebitArray(x).DayWeekNo > 4 Then
                     CalculatedNo = CalculatedNo + 1
                 Else
-                    NextDate = AddWeeks(DirectDebitArray(x).DayWeekNo, Date1)
+                    NextDate = AddWeeks(DirectDebitArray(x).DayWeekNo, TodaysDate)
                     CalculatedNo = CalculatedNo + 1
-                    'State Date1Year is the month number of the next date
+                    'State FirstMonth is the month number of the next date
                     DateArray = NextDate
-                    Date1Year = DateArray(4) & DateArray(5)
+                    FirstMonth = DateArray(4) & DateArray(5)
                     'Create the next date that is the given weeks after the additable date
                     NextDate = AddWeeks(DirectDebitArray(x).DayWeekNo, NextDate)
                     'The month of the calculated date MUST match for the loop to continue
                     DateArray = NextDate
-                    Date1Month = DateArray(4) & DateArray(5)
-                    Do Until Date1Month <> Date1Year
+                    NextMonth = DateArray(4) & DateArray(5)
+                    Do Until NextMonth <> FirstMonth
                         CalculatedNo = CalculatedNo + 1
                         NextDate = AddWeeks(DirectDebitArray(x).DayWeekNo, NextDate)
                         DateArray = NextDate
-                        Date1Month = DateArray(4) & DateArray(5)
+                        NextMonth = DateArray(4) & DateArray(5)
                     Loop
                 End If
             End If
@@ -1027,11 +1027,11 @@ Module Module1
         'current date.
         Dim Day As String
         Dim Month As String
-        Dim Date1Year As String
+        Dim Year As String
         Dim DateArray(9) As Char
         DateArray = DateString
 
-        Date1Year = DateArray(6) & DateArray(7) & DateArray(8) & DateArray(9)
+        Year = DateArray(6) & DateArray(7) & DateArray(8) & DateArray(9)
         Month = DateArray(0) & DateArray(1)
         ' Day is compared with DayOfMonth below as text, not as numbers. That matches numeric
         ' order only when DayOfMonth has two digits, as ConvertDayNo returns.
@@ -1046,7 +1046,7 @@ Module Module1
             ' Month 13 wraps to January of the next year.
             If Month = "13" Then
                 Month = "01"
-                Date1Year = Convert.ToString(CDbl(Date1Year) + 1)
+                Year = Convert.ToString(CDbl(Year) + 1)
             End If
         End If
 
@@ -1069,12 +1069,12 @@ Module Module1
         ElseIf (CDbl(Day) = 30) And (Month = "02") Then 'If the change will lead into a february then switch to the first of March
             Day = "01"
             Month = "03"
-        ElseIf (CDbl(Day) = 29) And (Month = "02") And (CDbl(Date1Year) <> 2004) And (CDbl(Date1Year) <> 2008) And (CDbl(Date1Year) <> 2012) And (CDbl(Date1Year) <> 2016) And (CDbl(Date1Year) <> 2020) And (CDbl(Date1Year) <> 2024) Then 'If the change will lead into a february in a non leap-year then switch to the first of March becuase this year is not 2004, 2008 etc.
+        ElseIf (CDbl(Day) = 29) And (Month = "02") And (CDbl(Year) <> 2004) And (CDbl(Year) <> 2008) And (CDbl(Year) <> 2012) And (CDbl(Year) <> 2016) And (CDbl(Year) <> 2020) And (CDbl(Year) <> 2024) Then 'If the change will lead into a february in a non leap-year then switch to the first of March becuase this year is not 2004, 2008 etc.
             Day = "01"
             Month = "03"
         End If
 
-        AddMonth = Date1Year & Month & Day
+        AddMonth = Year & Month & Day
 
     End Function
 
