@@ -23,7 +23,7 @@ Partial Public Class Form1
         Dim MyArial As New Font("Arial", 10)
         Dim MyArialSmall As New Font("Arial", 7)
 
-        Dim PColumn, PRow As Integer
+        Dim BarX, LabelY As Integer
 
         ClearChart()
 
@@ -43,11 +43,11 @@ Partial Public Class Form1
             GraphicsChart.DrawString("Bar Chart - ordered Alphabetically", MyArial, BlackBrush, 350, 434)
         End If
 
-        Dim i2, j, k, i6 As Integer
-        Dim NormalisedAmount, ZeroPosition, YAxisValue As Single
-        Dim TempString, VScalingT As String
+        Dim Row, j, k, GridLine As Integer
+        Dim NormalisedAmount, LowestBalance, HighestBalance As Single
+        Dim TempString, GraphType As String
         Dim DisplayDate As String
-        Dim CreditXPosition, StringLength, Amount As Integer
+        Dim XAxisY, StringLength, Amount As Integer
         Dim YPosition As Single
         Dim Smallest, Largest, YAxisDivision As Integer
         Dim BarDescriptor As String
@@ -56,36 +56,36 @@ Partial Public Class Form1
         ' previous state.
         If NoOfAccounts > 0 Then
 
-            ZeroPosition = ActiveOpeningBalance
-            YAxisValue = ActiveOpeningBalance
+            LowestBalance = ActiveOpeningBalance
+            HighestBalance = ActiveOpeningBalance
             ' The range covers every transaction row, not just the nine on this page, so the axis
             ' scale stays the same while paging. Rows with an empty Description are skipped. The
             ' opening balance seeds both extremes, so it always fits on the chart.
-            For i2 = FirstTransactionRow To FirstTransactionRow + NoOfTransactions - 1
-                If DisplayArray(i2).Description <> "" Then
-                    NormalisedAmount = CSng(DisplayArray(i2).Balance)
-                    If NormalisedAmount > YAxisValue Then
-                        YAxisValue = NormalisedAmount
+            For Row = FirstTransactionRow To FirstTransactionRow + NoOfTransactions - 1
+                If DisplayArray(Row).Description <> "" Then
+                    NormalisedAmount = CSng(DisplayArray(Row).Balance)
+                    If NormalisedAmount > HighestBalance Then
+                        HighestBalance = NormalisedAmount
                     End If
-                    If NormalisedAmount < ZeroPosition Then
-                        ZeroPosition = NormalisedAmount
+                    If NormalisedAmount < LowestBalance Then
+                        LowestBalance = NormalisedAmount
                     End If
                 End If
             Next
-            If YAxisValue <= 0 Then
+            If HighestBalance <= 0 Then
                 Largest = 0
             Else
                 ' Int floors, so the top lands strictly above the highest balance: 250.40 gives
                 ' 251. A zero or negative maximum pins the top at 0.
-                Largest = CInt(Int(YAxisValue) + 1)
+                Largest = CInt(Int(HighestBalance) + 1)
 
             End If
-            If ZeroPosition >= 0 Then
+            If LowestBalance >= 0 Then
                 Smallest = 0
             Else
                 ' Int floors toward negative infinity, so -100.20 gives -101 and then -102,
                 ' strictly below the lowest balance.
-                Smallest = CInt(Int(ZeroPosition) - 1)
+                Smallest = CInt(Int(LowestBalance) - 1)
 
             End If
 
@@ -95,7 +95,7 @@ Partial Public Class Form1
             ' Mixed branch is taken with a division of 1.
             If Smallest < 0 And Largest = 0 Then
                 'negative
-                VScalingT = "Negative"
+                GraphType = "Negative"
                 ' Example: Smallest -102 gives Int(102 / 14) + 1 = 8, and the bottom moves to 0 -
                 ' 8 * 14 = -112.
                 NormalisedAmount = CInt(Largest - Smallest)
@@ -104,7 +104,7 @@ Partial Public Class Form1
 
             ElseIf Smallest = 0 And Largest > 0 Then
                 'positive
-                VScalingT = "Positive"
+                GraphType = "Positive"
                 ' Example: Largest 251 gives Int(251 / 14) + 1 = 18, and the top becomes 18 * 14 =
                 ' 252, labelled 0, 36, 72 and so on up to 252.
                 NormalisedAmount = Largest
@@ -112,7 +112,7 @@ Partial Public Class Form1
                 Largest = Smallest + (YAxisDivision * 14)
             Else
                 'mixed
-                VScalingT = "Mixed"
+                GraphType = "Mixed"
                 ' The range is anchored at Smallest and the top is recomputed. Example: -51 to 101
                 ' spans 152, the division is Int(152 / 14) + 1 = 11, and the top becomes -51 + 154
                 ' = 103.
@@ -122,21 +122,21 @@ Partial Public Class Form1
             End If
 
             
-            If VScalingT = "Negative" Then
+            If GraphType = "Negative" Then
                 ' In the Negative layout the x axis sits at the top, since every bar hangs below
                 ' zero, and its ticks point up.
-                CreditXPosition = 111
+                XAxisY = 111
                 'draw x axis
-                GraphicsChart.FillRectangle(BlackBrush, 90, CreditXPosition, 715, 2)
-                GraphicsChart.FillRectangle(BlackBrush, 155, CreditXPosition - 3, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 80, CreditXPosition - 3, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 160, CreditXPosition - 3, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 240, CreditXPosition - 3, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 320, CreditXPosition - 3, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 400, CreditXPosition - 3, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 480, CreditXPosition - 3, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 560, CreditXPosition - 3, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 640, CreditXPosition - 3, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 90, XAxisY, 715, 2)
+                GraphicsChart.FillRectangle(BlackBrush, 155, XAxisY - 3, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 80, XAxisY - 3, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 160, XAxisY - 3, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 240, XAxisY - 3, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 320, XAxisY - 3, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 400, XAxisY - 3, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 480, XAxisY - 3, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 560, XAxisY - 3, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 640, XAxisY - 3, 2, 5)
 
 
                 ' "Balance" is written vertically, one letter every 10 pixels.
@@ -248,8 +248,8 @@ Partial Public Class Form1
                 End If
                 StringLength = TempString.Length
                 GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, 80 - (StringLength * 4), 72 + 35)
-                PColumn = 155
-                PRow = 97
+                BarX = 155
+                LabelY = 97
                 If NoOfTransactions > 0 Then
                     ' At most nine bars are shown, from G2StartColumn up to the last transaction
                     ' row. The nine slots sit 80 pixels apart from x 155 to 795, matching the nine
@@ -260,88 +260,88 @@ Partial Public Class Form1
                         j = G2StartColumn + 8
                     End If
 
-                    For i2 = G2StartColumn To j
+                    For Row = G2StartColumn To j
                         'adjust x coordinate
                         If OrderIndex = 1 Then
                             ' The Negative layout uses DisplayPartDate and prints bar labels above
                             ' the top axis at y 97.
-                            DisplayDate = DisplayPartDate(DisplayArray(i2).DateYYYYMMDD)
-                            GraphicsChart.DrawString(DisplayDate, MyArialSmall, BlackBrush, PColumn - (DisplayDate.Length * 2), PRow)
+                            DisplayDate = DisplayPartDate(DisplayArray(Row).DateYYYYMMDD)
+                            GraphicsChart.DrawString(DisplayDate, MyArialSmall, BlackBrush, BarX - (DisplayDate.Length * 2), LabelY)
                         ElseIf OrderIndex = 2 Then
-                            TempString = ConvertAmount(DisplayArray(i2).Amount)
+                            TempString = ConvertAmount(DisplayArray(Row).Amount)
                             ' Amounts for any Choice other than "Credit" are bracketed. Bar labels
                             ' are centred on the bar at about 2 pixels per character either side.
-                            If DisplayArray(i2).Choice <> "Credit" Then
+                            If DisplayArray(Row).Choice <> "Credit" Then
                                 TempString = "(" + TempString + ")"
                             End If
-                            GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, PColumn - (TempString.Length * 2), PRow)
+                            GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, BarX - (TempString.Length * 2), LabelY)
                         Else
-                            BarDescriptor = DisplayArray(i2).Description
+                            BarDescriptor = DisplayArray(Row).Description
                             ' Descriptions are cut to their first 17 characters.
                             If BarDescriptor.Length > 17 Then
                                 BarDescriptor = BarDescriptor.Remove(17, BarDescriptor.Length - 17)
                             End If
-                            GraphicsChart.DrawString(BarDescriptor, MyArialSmall, BlackBrush, PColumn - (BarDescriptor.Length * 2), PRow)
+                            GraphicsChart.DrawString(BarDescriptor, MyArialSmall, BlackBrush, BarX - (BarDescriptor.Length * 2), LabelY)
                         End If
 
                         'adjust y coordinate
-                        If CDbl(DisplayArray(i2).Balance) < 0 Then
-                            ' i6 becomes the first gridline whose value is above the balance,
+                        If CDbl(DisplayArray(Row).Balance) < 0 Then
+                            ' GridLine becomes the first gridline whose value is above the balance,
                             ' capped at 14. NormalisedAmount is the fraction, between -1 and 0,
                             ' back down from that gridline. Example: Smallest -112, division 8,
-                            ' balance -50 gives i6 = 8 (gridline -48), fraction -0.25, and
+                            ' balance -50 gives GridLine = 8 (gridline -48), fraction -0.25, and
                             ' YPosition 391 - (160 - 5) = 236. That equals 391 - 20 * (balance -
                             ' Smallest) / YAxisDivision.
-                            i6 = 0
-                            Do Until CDbl(DisplayArray(i2).Balance) < Smallest + (i6 * YAxisDivision) Or i6 = 14
-                                i6 += 1
+                            GridLine = 0
+                            Do Until CDbl(DisplayArray(Row).Balance) < Smallest + (GridLine * YAxisDivision) Or GridLine = 14
+                                GridLine += 1
                             Loop
-                            NormalisedAmount = CSng((CDbl(DisplayArray(i2).Balance) - (Smallest + (i6 * YAxisDivision))) / YAxisDivision)
-                            YPosition = 72 + 319 - ((i6 * 20) + NormalisedAmount * 20)
+                            NormalisedAmount = CSng((CDbl(DisplayArray(Row).Balance) - (Smallest + (GridLine * YAxisDivision))) / YAxisDivision)
+                            YPosition = 72 + 319 - ((GridLine * 20) + NormalisedAmount * 20)
                         Else
                             YPosition = 72 + 41
                         End If
 
                         ' Bars hang from just below the top x axis. A zero balance keeps YPosition
                         ' at 113, which gives a 1-pixel bar.
-                        GraphicsChart.FillRectangle(RedBrush, PColumn - 10, 72 + 41, 20, YPosition - (72 + 40))
-                        PColumn += 80
+                        GraphicsChart.FillRectangle(RedBrush, BarX - 10, 72 + 41, 20, YPosition - (72 + 40))
+                        BarX += 80
                     Next
                 End If
                 ' The opening balance bar is added only when this page holds fewer than nine
                 ' transactions, so it takes the next free slot. When the ninth slot holds the last
                 ' row, no opening bar is drawn and the right arrow stays visible.
                 If G2StartColumn + 8 > FirstTransactionRow + NoOfTransactions - 1 Then
-                    GraphicsChart.DrawString("Opening Balance", MyArialSmall, BlackBrush, PColumn - 36, PRow)
+                    GraphicsChart.DrawString("Opening Balance", MyArialSmall, BlackBrush, BarX - 36, LabelY)
                     If ActiveOpeningBalance < 0 Then
-                        i6 = 0
-                        Do Until ActiveOpeningBalance < Smallest + (i6 * YAxisDivision) Or i6 = 14
-                            i6 += 1
+                        GridLine = 0
+                        Do Until ActiveOpeningBalance < Smallest + (GridLine * YAxisDivision) Or GridLine = 14
+                            GridLine += 1
                         Loop
-                        NormalisedAmount = CSng(ActiveOpeningBalance - (Smallest + (i6 * YAxisDivision))) / YAxisDivision
-                        YPosition = 72 + 319 - ((i6 * 20) + NormalisedAmount * 20)
+                        NormalisedAmount = CSng(ActiveOpeningBalance - (Smallest + (GridLine * YAxisDivision))) / YAxisDivision
+                        YPosition = 72 + 319 - ((GridLine * 20) + NormalisedAmount * 20)
                     Else
                         YPosition = 72 + 41
                     End If
 
-                    GraphicsChart.FillRectangle(RedBrush, PColumn - 10, 72 + 41, 20, YPosition - (72 + 40))
+                    GraphicsChart.FillRectangle(RedBrush, BarX - 10, 72 + 41, 20, YPosition - (72 + 40))
                 End If
 
-            ElseIf VScalingT = "Positive" Then
+            ElseIf GraphType = "Positive" Then
                 ' In the Positive layout the x axis is at y 392, just under the bottom gridline at
                 ' 391.
-                CreditXPosition = 392
+                XAxisY = 392
                 'draw x axis
-                GraphicsChart.FillRectangle(BlackBrush, 90, CreditXPosition, 715, 2)
-                GraphicsChart.FillRectangle(BlackBrush, 155, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 80, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 160, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 240, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 320, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 400, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 480, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 560, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 640, CreditXPosition, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 90, XAxisY, 715, 2)
+                GraphicsChart.FillRectangle(BlackBrush, 155, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 80, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 160, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 240, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 320, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 400, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 480, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 560, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 640, XAxisY, 2, 5)
 
                 GraphicsChart.DrawString("B", MyArial, BlackBrush, 35, 72 + 142)
                 GraphicsChart.DrawString("a", MyArial, BlackBrush, 35, 72 + 152)
@@ -408,8 +408,8 @@ Partial Public Class Form1
                 StringLength = TempString.Length
                 GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, 80 - (StringLength * 4), 72 + 35)
 
-                PColumn = 155
-                PRow = 72 + 325
+                BarX = 155
+                LabelY = 72 + 325
                 If NoOfTransactions > 0 Then
                     If G2StartColumn + 8 >= FirstTransactionRow + NoOfTransactions - 1 Then
                         j = FirstTransactionRow + NoOfTransactions - 1
@@ -417,72 +417,72 @@ Partial Public Class Form1
                         j = G2StartColumn + 8
                     End If
 
-                    ' In this layout PColumn advances only for rows with a Description. Empty rows
+                    ' In this layout BarX advances only for rows with a Description. Empty rows
                     ' leave no gap, and the opening bar follows the last bar drawn.
-                    For i2 = G2StartColumn To j
+                    For Row = G2StartColumn To j
                         'adjust x coordinate
-                        If DisplayArray(i2).Description <> "" Then
+                        If DisplayArray(Row).Description <> "" Then
                             If OrderIndex = 1 Then
-                                DisplayDate = DisplayFullDate(DisplayArray(i2).DateYYYYMMDD)
+                                DisplayDate = DisplayFullDate(DisplayArray(Row).DateYYYYMMDD)
                                 ' Drops the last four characters of the full date text.
                                 DisplayDate = DisplayDate.Remove(DisplayDate.Length - 4, 4)
-                                GraphicsChart.DrawString(DisplayDate, MyArialSmall, BlackBrush, PColumn - (DisplayDate.Length * 2), PRow)
+                                GraphicsChart.DrawString(DisplayDate, MyArialSmall, BlackBrush, BarX - (DisplayDate.Length * 2), LabelY)
                             ElseIf OrderIndex = 2 Then
-                                TempString = ConvertAmount(DisplayArray(i2).Amount)
-                                If DisplayArray(i2).Choice <> "Credit" Then
+                                TempString = ConvertAmount(DisplayArray(Row).Amount)
+                                If DisplayArray(Row).Choice <> "Credit" Then
                                     TempString = "(" + TempString + ")"
                                 End If
-                                GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, PColumn - (TempString.Length * 2), PRow)
+                                GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, BarX - (TempString.Length * 2), LabelY)
                             Else
-                                BarDescriptor = DisplayArray(i2).Description
+                                BarDescriptor = DisplayArray(Row).Description
                                 If BarDescriptor.Length > 17 Then
                                     BarDescriptor = BarDescriptor.Remove(17, BarDescriptor.Length - 17)
                                 End If
-                                GraphicsChart.DrawString(BarDescriptor, MyArialSmall, BlackBrush, PColumn - (BarDescriptor.Length * 2), PRow)
+                                GraphicsChart.DrawString(BarDescriptor, MyArialSmall, BlackBrush, BarX - (BarDescriptor.Length * 2), LabelY)
                             End If
 
 
                             'adjust y coordinate
-                            If CDbl(DisplayArray(i2).Balance) > 0 Then
-                                ' Example: division 18 and balance 100 give i6 = 6 (gridline 108),
-                                ' fraction about -0.444 and YPosition about 279.9. The bar then
-                                ' rises about 112 pixels from the x axis at 392.
-                                i6 = 0
-                                Do Until CDbl(DisplayArray(i2).Balance) < Smallest + (i6 * YAxisDivision) Or i6 = 14
-                                    i6 += 1
+                            If CDbl(DisplayArray(Row).Balance) > 0 Then
+                                ' Example: division 18 and balance 100 give GridLine = 6 (gridline
+                                ' 108), fraction about -0.444 and YPosition about 279.9. The bar
+                                ' then rises about 112 pixels from the x axis at 392.
+                                GridLine = 0
+                                Do Until CDbl(DisplayArray(Row).Balance) < Smallest + (GridLine * YAxisDivision) Or GridLine = 14
+                                    GridLine += 1
                                 Loop
-                                NormalisedAmount = CSng((CDbl(DisplayArray(i2).Balance) - (Smallest + (i6 * YAxisDivision))) / YAxisDivision)
-                                YPosition = 72 + 319 - ((i6 * 20) + NormalisedAmount * 20)
-                                GraphicsChart.FillRectangle(RedBrush, PColumn - 10, YPosition, 20, 72 + 320 - YPosition)
+                                NormalisedAmount = CSng((CDbl(DisplayArray(Row).Balance) - (Smallest + (GridLine * YAxisDivision))) / YAxisDivision)
+                                YPosition = 72 + 319 - ((GridLine * 20) + NormalisedAmount * 20)
+                                GraphicsChart.FillRectangle(RedBrush, BarX - 10, YPosition, 20, 72 + 320 - YPosition)
                             Else
-                                i6 = 0
-                                Do Until 0 < Smallest + (i6 * YAxisDivision) Or i6 = 14
-                                    i6 += 1
+                                GridLine = 0
+                                Do Until 0 < Smallest + (GridLine * YAxisDivision) Or GridLine = 14
+                                    GridLine += 1
                                 Loop
-                                NormalisedAmount = CSng(-(Smallest + (i6 * YAxisDivision)) / YAxisDivision)
-                                YPosition = 72 + 319 - ((i6 * 20) + NormalisedAmount * 20)
+                                NormalisedAmount = CSng(-(Smallest + (GridLine * YAxisDivision)) / YAxisDivision)
+                                YPosition = 72 + 319 - ((GridLine * 20) + NormalisedAmount * 20)
                                 ' A zero balance is drawn as a 1-pixel marker on the bottom
                                 ' gridline at 391.
-                                GraphicsChart.FillRectangle(RedBrush, PColumn - 10, 72 + 319, 20, 1)
+                                GraphicsChart.FillRectangle(RedBrush, BarX - 10, 72 + 319, 20, 1)
                             End If
 
-                            PColumn += 80
+                            BarX += 80
                         End If
                     Next
                 End If
                 If G2StartColumn + 8 > FirstTransactionRow + NoOfTransactions - 1 Then
-                    GraphicsChart.DrawString("Opening Balance", MyArialSmall, BlackBrush, PColumn - 36, PRow)
+                    GraphicsChart.DrawString("Opening Balance", MyArialSmall, BlackBrush, BarX - 36, LabelY)
                     If ActiveOpeningBalance > 0 Then
-                        i6 = 0
-                        Do Until ActiveOpeningBalance < Smallest + (i6 * YAxisDivision) Or i6 = 14
-                            i6 += 1
+                        GridLine = 0
+                        Do Until ActiveOpeningBalance < Smallest + (GridLine * YAxisDivision) Or GridLine = 14
+                            GridLine += 1
                         Loop
-                        NormalisedAmount = CSng(ActiveOpeningBalance - (Smallest + (i6 * YAxisDivision))) / YAxisDivision
-                        YPosition = 72 + 319 - ((i6 * 20) + NormalisedAmount * 20)
-                        GraphicsChart.FillRectangle(RedBrush, PColumn - 10, YPosition, 20, 72 + 320 - YPosition)
+                        NormalisedAmount = CSng(ActiveOpeningBalance - (Smallest + (GridLine * YAxisDivision))) / YAxisDivision
+                        YPosition = 72 + 319 - ((GridLine * 20) + NormalisedAmount * 20)
+                        GraphicsChart.FillRectangle(RedBrush, BarX - 10, YPosition, 20, 72 + 320 - YPosition)
                     Else
-                        YPosition = 72 + 319 - ((i6 * 20) + NormalisedAmount * 20)
-                        GraphicsChart.FillRectangle(RedBrush, PColumn - 10, 72 + 319, 20, 1)
+                        YPosition = 72 + 319 - ((GridLine * 20) + NormalisedAmount * 20)
+                        GraphicsChart.FillRectangle(RedBrush, BarX - 10, 72 + 319, 20, 1)
                     End If
 
                 End If
@@ -490,18 +490,18 @@ Partial Public Class Form1
             Else
                 ' The Mixed layout keeps the x axis at the bottom and marks zero with a separate
                 ' dotted line.
-                CreditXPosition = 392
+                XAxisY = 392
                 'draw x axis
-                GraphicsChart.FillRectangle(BlackBrush, 90, CreditXPosition, 715, 2)
-                GraphicsChart.FillRectangle(BlackBrush, 155, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 80, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 160, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 240, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 320, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 400, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 480, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 560, CreditXPosition, 2, 5)
-                GraphicsChart.FillRectangle(BlackBrush, 155 + 640, CreditXPosition, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 90, XAxisY, 715, 2)
+                GraphicsChart.FillRectangle(BlackBrush, 155, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 80, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 160, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 240, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 320, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 400, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 480, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 560, XAxisY, 2, 5)
+                GraphicsChart.FillRectangle(BlackBrush, 155 + 640, XAxisY, 2, 5)
 
 
                 GraphicsChart.DrawString("B", MyArial, BlackBrush, 35, 72 + 139)
@@ -603,15 +603,15 @@ Partial Public Class Form1
                 GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, 80 - (StringLength * 4), 72 + 35)
 
                 If NoOfTransactions > 0 Then
-                    i6 = 0
+                    GridLine = 0
                     ' This works out to 391 + 20 * Smallest / YAxisDivision. Example: Smallest -51
                     ' and division 11 put zero about 92.7 pixels above the bottom gridline, at
                     ' 298.3, so ZeroY becomes 298.
-                    Do Until 0 < Smallest + (i6 * YAxisDivision) Or i6 = 14
-                        i6 += 1
+                    Do Until 0 < Smallest + (GridLine * YAxisDivision) Or GridLine = 14
+                        GridLine += 1
                     Loop
-                    NormalisedAmount = CSng((Smallest + (i6 * YAxisDivision)) / YAxisDivision)
-                    YPosition = 72 + 319 - ((i6 * 20) - NormalisedAmount * 20)
+                    NormalisedAmount = CSng((Smallest + (GridLine * YAxisDivision)) / YAxisDivision)
+                    YPosition = 72 + 319 - ((GridLine * 20) - NormalisedAmount * 20)
                     ' Bars in this layout and the opening balance bar measure from ZeroY.
                     ZeroY = CInt(YPosition)
 
@@ -623,12 +623,12 @@ Partial Public Class Form1
                    
                 End If
 
-                PColumn = 155
-                If VScalingT = "Negative" Then
-                    PRow = 72 + 25
+                BarX = 155
+                If GraphType = "Negative" Then
+                    LabelY = 72 + 25
 
                 Else
-                    PRow = 72 + 325
+                    LabelY = 72 + 325
                 End If
 
                 If NoOfTransactions > 0 Then
@@ -640,77 +640,77 @@ Partial Public Class Form1
 
                     ' As in the Positive layout, only rows with a Description take a slot, so the
                     ' opening bar follows the last bar drawn.
-                    For i2 = G2StartColumn To j
+                    For Row = G2StartColumn To j
                         'adjust x coordinate
-                        If DisplayArray(i2).Description <> "" Then
+                        If DisplayArray(Row).Description <> "" Then
                             If OrderIndex = 1 Then
-                                DisplayDate = DisplayFullDate(DisplayArray(i2).DateYYYYMMDD)
+                                DisplayDate = DisplayFullDate(DisplayArray(Row).DateYYYYMMDD)
                                 DisplayDate = DisplayDate.Remove(DisplayDate.Length - 4, 4)
-                                GraphicsChart.DrawString(DisplayDate, MyArialSmall, BlackBrush, PColumn - (DisplayDate.Length * 2), PRow)
+                                GraphicsChart.DrawString(DisplayDate, MyArialSmall, BlackBrush, BarX - (DisplayDate.Length * 2), LabelY)
                             ElseIf OrderIndex = 2 Then
-                                TempString = ConvertAmount(DisplayArray(i2).Amount)
-                                If DisplayArray(i2).Choice <> "Credit" Then
+                                TempString = ConvertAmount(DisplayArray(Row).Amount)
+                                If DisplayArray(Row).Choice <> "Credit" Then
                                     TempString = "(" + TempString + ")"
                                 End If
-                                GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, PColumn - (TempString.Length * 2), PRow)
+                                GraphicsChart.DrawString(TempString, MyArialSmall, BlackBrush, BarX - (TempString.Length * 2), LabelY)
                             Else
-                                BarDescriptor = DisplayArray(i2).Description
+                                BarDescriptor = DisplayArray(Row).Description
                                 If BarDescriptor.Length > 17 Then
                                     BarDescriptor = BarDescriptor.Remove(17, BarDescriptor.Length - 17)
                                 End If
-                                GraphicsChart.DrawString(BarDescriptor, MyArialSmall, BlackBrush, PColumn - (BarDescriptor.Length * 2), PRow)
+                                GraphicsChart.DrawString(BarDescriptor, MyArialSmall, BlackBrush, BarX - (BarDescriptor.Length * 2), LabelY)
                             End If
 
-                            If CDbl(DisplayArray(i2).Balance) > 0 Then
+                            If CDbl(DisplayArray(Row).Balance) > 0 Then
                                 'adjust y coordinate
-                                i6 = 0
-                                Do Until CDbl(DisplayArray(i2).Balance) < Smallest + (i6 * YAxisDivision) Or i6 = 14
-                                    i6 += 1
+                                GridLine = 0
+                                Do Until CDbl(DisplayArray(Row).Balance) < Smallest + (GridLine * YAxisDivision) Or GridLine = 14
+                                    GridLine += 1
                                 Loop
-                                NormalisedAmount = CSng((CDbl(DisplayArray(i2).Balance) - (Smallest + (i6 * YAxisDivision))) / YAxisDivision)
-                                YPosition = 72 + 319 - ((i6 * 20) + NormalisedAmount * 20)
-                                GraphicsChart.FillRectangle(RedBrush, PColumn - 10, YPosition, 20, ZeroY - YPosition)
-                            ElseIf CDbl(DisplayArray(i2).Balance) < 0 Then
-                                i6 = 0
-                                Do Until CDbl(DisplayArray(i2).Balance) < Smallest + (i6 * YAxisDivision) Or i6 = 14
-                                    i6 += 1
+                                NormalisedAmount = CSng((CDbl(DisplayArray(Row).Balance) - (Smallest + (GridLine * YAxisDivision))) / YAxisDivision)
+                                YPosition = 72 + 319 - ((GridLine * 20) + NormalisedAmount * 20)
+                                GraphicsChart.FillRectangle(RedBrush, BarX - 10, YPosition, 20, ZeroY - YPosition)
+                            ElseIf CDbl(DisplayArray(Row).Balance) < 0 Then
+                                GridLine = 0
+                                Do Until CDbl(DisplayArray(Row).Balance) < Smallest + (GridLine * YAxisDivision) Or GridLine = 14
+                                    GridLine += 1
                                 Loop
-                                NormalisedAmount = CSng((CDbl(DisplayArray(i2).Balance) - (Smallest + (i6 * YAxisDivision))) / YAxisDivision)
-                                YPosition = 72 + 319 - ((i6 * 20) + NormalisedAmount * 20)
+                                NormalisedAmount = CSng((CDbl(DisplayArray(Row).Balance) - (Smallest + (GridLine * YAxisDivision))) / YAxisDivision)
+                                YPosition = 72 + 319 - ((GridLine * 20) + NormalisedAmount * 20)
                                 ' Negative bars start at ZeroY + 1 and run down to the balance's
                                 ' position.
-                                GraphicsChart.FillRectangle(RedBrush, PColumn - 10, ZeroY + 1, 20, YPosition - ZeroY)
+                                GraphicsChart.FillRectangle(RedBrush, BarX - 10, ZeroY + 1, 20, YPosition - ZeroY)
                             Else
-                                GraphicsChart.FillRectangle(RedBrush, PColumn - 10, ZeroY, 20, 1)
+                                GraphicsChart.FillRectangle(RedBrush, BarX - 10, ZeroY, 20, 1)
                             End If
 
-                            PColumn += 80
+                            BarX += 80
                         End If
                     Next
 
                 End If
                 If G2StartColumn + 8 > FirstTransactionRow + NoOfTransactions - 1 Then
-                    GraphicsChart.DrawString("Opening Balance", MyArialSmall, BlackBrush, PColumn - 36, PRow)
+                    GraphicsChart.DrawString("Opening Balance", MyArialSmall, BlackBrush, BarX - 36, LabelY)
                     If ActiveOpeningBalance > 0 Then
-                        i6 = 0
-                        Do Until ActiveOpeningBalance < Smallest + (i6 * YAxisDivision) Or i6 = 14
-                            i6 += 1
+                        GridLine = 0
+                        Do Until ActiveOpeningBalance < Smallest + (GridLine * YAxisDivision) Or GridLine = 14
+                            GridLine += 1
                         Loop
-                        NormalisedAmount = CSng(ActiveOpeningBalance - (Smallest + (i6 * YAxisDivision))) / YAxisDivision
-                        YPosition = 72 + 319 - ((i6 * 20) + NormalisedAmount * 20)
-                        GraphicsChart.FillRectangle(RedBrush, PColumn - 10, YPosition, 20, ZeroY - YPosition)
+                        NormalisedAmount = CSng(ActiveOpeningBalance - (Smallest + (GridLine * YAxisDivision))) / YAxisDivision
+                        YPosition = 72 + 319 - ((GridLine * 20) + NormalisedAmount * 20)
+                        GraphicsChart.FillRectangle(RedBrush, BarX - 10, YPosition, 20, ZeroY - YPosition)
                     ElseIf ActiveOpeningBalance < 0 Then
-                        i6 = 0
-                        Do Until ActiveOpeningBalance < Smallest + (i6 * YAxisDivision) Or i6 = 14
-                            i6 += 1
+                        GridLine = 0
+                        Do Until ActiveOpeningBalance < Smallest + (GridLine * YAxisDivision) Or GridLine = 14
+                            GridLine += 1
                         Loop
-                        NormalisedAmount = CSng(ActiveOpeningBalance - (Smallest + (i6 * YAxisDivision))) / YAxisDivision
-                        YPosition = 72 + 319 - ((i6 * 20) + NormalisedAmount * 20)
-                        GraphicsChart.FillRectangle(RedBrush, PColumn - 10, ZeroY + 1, 20, YPosition - ZeroY)
+                        NormalisedAmount = CSng(ActiveOpeningBalance - (Smallest + (GridLine * YAxisDivision))) / YAxisDivision
+                        YPosition = 72 + 319 - ((GridLine * 20) + NormalisedAmount * 20)
+                        GraphicsChart.FillRectangle(RedBrush, BarX - 10, ZeroY + 1, 20, YPosition - ZeroY)
                     ElseIf NoOfTransactions = 0 Then
-                        GraphicsChart.FillRectangle(RedBrush, PColumn - 10, 72 + 319, 20, 1)
+                        GraphicsChart.FillRectangle(RedBrush, BarX - 10, 72 + 319, 20, 1)
                     Else
-                        GraphicsChart.FillRectangle(RedBrush, PColumn - 10, ZeroY, 20, 1)
+                        GraphicsChart.FillRectangle(RedBrush, BarX - 10, ZeroY, 20, 1)
                     End If
                 End If
             End If

@@ -5,7 +5,7 @@ Partial Public Class Form1
     ''' Draws the balance line graph for one page of up to nine transactions, starting at
     ''' G3StartColumn. Once the page reaches the last transaction, the opening balance is added as
     ''' one more point. The vertical scale always has 14 intervals of 20 px, running from y 391
-    ''' (ScaleMin) up to y 111 (ScaleValue). Columns are 80 px apart, starting at x 155.
+    ''' (ScaleMin) up to y 111 (ScaleMax). Columns are 80 px apart, starting at x 155.
     ''' </summary>
     Private Sub DisplayGraph3()
         Dim BlackBrush As New SolidBrush(Color.Black)
@@ -18,19 +18,20 @@ Partial Public Class Form1
 
         Dim Col As Integer
         Dim Row As Integer
-        Dim ArrayIndex As Integer
+        Dim GridLine As Integer
+        Dim LabelY As Integer
         Dim ScaleMin As Integer
         Dim ColMax As Integer
         Dim Xposn As Integer
         Dim Yposn As Single
         Dim NewPoint As Single
         Dim Interval As Integer
-        Dim BalCategory As String
+        Dim GraphType As String
         Dim UpperBalance As Single
         Dim LowerBalance As Single
         Dim Balance As Single
         Dim LabelValue As Integer
-        Dim ScaleValue As Integer
+        Dim ScaleMax As Integer
         Dim StrLength As Integer
         Dim DateString As String
         Dim LabelString As String
@@ -79,9 +80,9 @@ Partial Public Class Form1
             ' Int rounds down, so adding 1 here and subtracting 1 below keep every balance
             ' strictly inside the scale. Example: a low of -30.2 gives Int -31, then ScaleMin -32.
             If UpperBalance <= 0 Then
-                ScaleValue = 0
+                ScaleMax = 0
             Else
-                ScaleValue = Int(UpperBalance) + 1
+                ScaleMax = Int(UpperBalance) + 1
             End If
             If LowerBalance >= 0 Then
                 ScaleMin = 0
@@ -91,30 +92,30 @@ Partial Public Class Form1
 
             ' The scale is widened to exactly 14 whole intervals. Interval is one more than span /
             ' 14 rounded down, so 14 * Interval always exceeds the span. Example, all positive
-            ' with a top balance of 1000: ScaleValue 1001, Interval Int(71.5) + 1 = 72, ScaleValue
+            ' with a top balance of 1000: ScaleMax 1001, Interval Int(71.5) + 1 = 72, ScaleMax
             ' becomes 1008.
-            If (ScaleMin < 0) And (ScaleValue = 0) Then
-                BalCategory = "Negative"
-                Balance = ScaleValue - ScaleMin
+            If (ScaleMin < 0) And (ScaleMax = 0) Then
+                GraphType = "Negative"
+                Balance = ScaleMax - ScaleMin
                 Interval = Int(Balance / 14) + 1
-                ScaleMin = ScaleValue - (Interval * 14)
-            ElseIf (ScaleMin = 0) And (ScaleValue > 0) Then
-                BalCategory = "Positive"
-                Balance = ScaleValue
+                ScaleMin = ScaleMax - (Interval * 14)
+            ElseIf (ScaleMin = 0) And (ScaleMax > 0) Then
+                GraphType = "Positive"
+                Balance = ScaleMax
                 Interval = Int(Balance / 14) + 1
-                ScaleValue = ScaleMin + (Interval * 14)
+                ScaleMax = ScaleMin + (Interval * 14)
             Else
                 ' Mixed also catches the case where every balance is zero: both bounds are 0, so
                 ' Interval is 1 and the scale runs from 0 to 14. Here ScaleMin is kept and only
-                ' the top moves. Example: ScaleMin -32 and ScaleValue 251 give a span of 283,
-                ' Interval 21 and a new ScaleValue of 262.
-                BalCategory = "Mixed"
-                Balance = ScaleValue + (ScaleMin * (-1))
+                ' the top moves. Example: ScaleMin -32 and ScaleMax 251 give a span of 283,
+                ' Interval 21 and a new ScaleMax of 262.
+                GraphType = "Mixed"
+                Balance = ScaleMax + (ScaleMin * (-1))
                 Interval = Int(Balance / 14) + 1
-                ScaleValue = ScaleMin + (Interval * 14)
+                ScaleMax = ScaleMin + (Interval * 14)
             End If
 
-            If BalCategory = "Negative" Then
+            If GraphType = "Negative" Then
                 ' Every balance here is zero or below, so the horizontal axis goes along the top
                 ' gridline at y 111. Its ticks point up, and column labels sit above it at y 97.
                 Yposn = 111
@@ -224,7 +225,7 @@ Partial Public Class Form1
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 147)
 
-                LabelValue = ScaleValue
+                LabelValue = ScaleMax
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
@@ -234,7 +235,7 @@ Partial Public Class Form1
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 107)
 
                 Xdate = 155
-                ArrayIndex = 97
+                LabelY = 97
 
                 If NoOfTransactions > 0 Then
                     ' A page shows at most nine transactions, G3StartColumn through G3StartColumn
@@ -250,7 +251,7 @@ Partial Public Class Form1
                             DateString = DisplayPartDate(DisplayArray(Col).DateYYYYMMDD)
                             ' Subtracting twice the label length moves the label left so it sits
                             ' roughly centred on its tick.
-                            GraphicsChart.DrawString(DateString, smallFont, BlackBrush, Xdate - (DateString.Length * 2), ArrayIndex)
+                            GraphicsChart.DrawString(DateString, smallFont, BlackBrush, Xdate - (DateString.Length * 2), LabelY)
                         ElseIf OrderIndex = 2 Then
                             LabelString = ConvertAmount(DisplayArray(Col).Amount)
                             ' Any entry whose Choice is not "Credit" shows its amount in
@@ -258,7 +259,7 @@ Partial Public Class Form1
                             If DisplayArray(Col).Choice <> "Credit" Then
                                 LabelString = "(" & LabelString & ")"
                             End If
-                            GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), ArrayIndex)
+                            GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), LabelY)
                         Else
                             LabelString = DisplayArray(Col).Description
                             ' Only the first 17 characters of a description are drawn, since each
@@ -266,22 +267,22 @@ Partial Public Class Form1
                             If LabelString.Length > 17 Then
                                 LabelString = LabelString.Remove(17, LabelString.Length - 17)
                             End If
-                            GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), ArrayIndex)
+                            GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), LabelY)
                         End If
-                        ' Row ends at the first gridline above the balance, capped at 14. Row then
-                        ' cancels out, so the point always equals 391 - 20 * (balance - ScaleMin)
-                        ' / Interval. Example: ScaleMin -28, Interval 2, balance -15 gives Row 7,
-                        ' a fraction of -0.5 and y 261.
+                        ' GridLine ends at the first gridline above the balance, capped at 14.
+                        ' GridLine then cancels out, so the point always equals 391 - 20 * (balance
+                        ' - ScaleMin) / Interval. Example: ScaleMin -28, Interval 2, balance -15
+                        ' gives GridLine 7, a fraction of -0.5 and y 261.
                         If DisplayArray(Col).Balance < 0 Then
-                            Row = 0
+                            GridLine = 0
                             Do
-                                If (DisplayArray(Col).Balance < ScaleMin + (Row * Interval)) Or Row = 14 Then
+                                If (DisplayArray(Col).Balance < ScaleMin + (GridLine * Interval)) Or GridLine = 14 Then
                                     Exit Do
                                 End If
-                                Row = Row + 1
+                                GridLine = GridLine + 1
                             Loop
-                            Balance = (DisplayArray(Col).Balance - (ScaleMin + (Row * Interval))) / Interval
-                            NewPoint = 391 - ((Row * 20) + (Balance * 20))
+                            Balance = (DisplayArray(Col).Balance - (ScaleMin + (GridLine * Interval))) / Interval
+                            NewPoint = 391 - ((GridLine * 20) + (Balance * 20))
                         Else
                             ' A balance of zero or more is pinned to the top axis at y 111, which
                             ' is where zero sits on this all-negative scale.
@@ -309,20 +310,20 @@ Partial Public Class Form1
                 ' equals the last row, the right arrow stays visible and the opening balance
                 ' appears on the next page.
                 If (G3StartColumn + 8) > (FirstTransactionRow + NoOfTransactions - 1) Then
-                    GraphicsChart.DrawString("Opening Balance", smallFont, BlackBrush, Xdate - 36, ArrayIndex)
+                    GraphicsChart.DrawString("Opening Balance", smallFont, BlackBrush, Xdate - 36, LabelY)
                     ' The connector to the opening balance restarts from the last transaction's
                     ' computed point, not from where the stepped segment ended.
                     LastYposn = NewPoint
                     If ActiveOpeningBalance < 0 Then
-                        Row = 0
+                        GridLine = 0
                         Do
-                            If (ActiveOpeningBalance < ScaleMin + (Row * Interval)) Or Row = 14 Then
+                            If (ActiveOpeningBalance < ScaleMin + (GridLine * Interval)) Or GridLine = 14 Then
                                 Exit Do
                             End If
-                            Row = Row + 1
+                            GridLine = GridLine + 1
                         Loop
-                        Balance = (ActiveOpeningBalance - (ScaleMin + (Row * Interval))) / Interval
-                        NewPoint = 391 - ((Row * 20) + (Balance * 20))
+                        Balance = (ActiveOpeningBalance - (ScaleMin + (GridLine * Interval))) / Interval
+                        NewPoint = 391 - ((GridLine * 20) + (Balance * 20))
                     Else
                         NewPoint = 111
                     End If
@@ -340,7 +341,7 @@ Partial Public Class Form1
                         Next
                     End If
                 End If
-            ElseIf BalCategory = "Positive" Then
+            ElseIf GraphType = "Positive" Then
                 ' Every balance here is zero or above, so the horizontal axis sits just under the
                 ' bottom gridline. Its ticks point down, and column labels go below it at y 397.
                 Yposn = 392
@@ -416,13 +417,13 @@ Partial Public Class Form1
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 147)
 
-                LabelValue = ScaleValue
+                LabelValue = ScaleMax
                 LabelString = Convert.ToString(LabelValue)
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 107)
 
                 Xdate = 155
-                ArrayIndex = 397
+                LabelY = 397
 
                 If NoOfTransactions > 0 Then
                     If (G3StartColumn + 8) >= (FirstTransactionRow + NoOfTransactions - 1) Then
@@ -435,31 +436,31 @@ Partial Public Class Form1
                         If OrderIndex = 1 Then
                             DateString = DisplayFullDate(DisplayArray(Col).DateYYYYMMDD)
                             DateString = DateString.Remove(DateString.Length - 4, 4)
-                            GraphicsChart.DrawString(DateString, smallFont, BlackBrush, Xdate - (DateString.Length * 2), ArrayIndex)
+                            GraphicsChart.DrawString(DateString, smallFont, BlackBrush, Xdate - (DateString.Length * 2), LabelY)
                         ElseIf OrderIndex = 2 Then
                             LabelString = ConvertAmount(DisplayArray(Col).Amount)
                             If DisplayArray(Col).Choice <> "Credit" Then
                                 LabelString = "(" & LabelString & ")"
                             End If
-                            GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), ArrayIndex)
+                            GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), LabelY)
                         Else
                             LabelString = DisplayArray(Col).Description
                             If LabelString.Length > 17 Then
                                 LabelString = LabelString.Remove(17, LabelString.Length - 17)
                             End If
-                            GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), ArrayIndex)
+                            GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), LabelY)
                         End If
                         'calculate graph point f
                         If DisplayArray(Col).Balance > 0 Then
-                            Row = 0
+                            GridLine = 0
                             Do
-                                If (DisplayArray(Col).Balance < ScaleMin + (Row * Interval)) Or Row = 14 Then
+                                If (DisplayArray(Col).Balance < ScaleMin + (GridLine * Interval)) Or GridLine = 14 Then
                                     Exit Do
                                 End If
-                                Row = Row + 1
+                                GridLine = GridLine + 1
                             Loop
-                            Balance = (DisplayArray(Col).Balance - (ScaleMin + (Row * Interval))) / Interval
-                            NewPoint = 391 - ((Row * 20) + (Balance * 20))
+                            Balance = (DisplayArray(Col).Balance - (ScaleMin + (GridLine * Interval))) / Interval
+                            NewPoint = 391 - ((GridLine * 20) + (Balance * 20))
                         Else
                             ' A balance of zero or below is pinned to the bottom axis at y 391,
                             ' which is zero on this all-positive scale.
@@ -481,18 +482,18 @@ Partial Public Class Form1
                     Next
                 End If
                 If (G3StartColumn + 8) > (FirstTransactionRow + NoOfTransactions - 1) Then
-                    GraphicsChart.DrawString("Opening Balance", smallFont, BlackBrush, Xdate - 36, ArrayIndex)
+                    GraphicsChart.DrawString("Opening Balance", smallFont, BlackBrush, Xdate - 36, LabelY)
                     LastYposn = NewPoint
                     If ActiveOpeningBalance > 0 Then
-                        Row = 0
+                        GridLine = 0
                         Do
-                            If (ActiveOpeningBalance < ScaleMin + (Row * Interval)) Or Row = 14 Then
+                            If (ActiveOpeningBalance < ScaleMin + (GridLine * Interval)) Or GridLine = 14 Then
                                 Exit Do
                             End If
-                            Row = Row + 1
+                            GridLine = GridLine + 1
                         Loop
-                        Balance = (ActiveOpeningBalance - (ScaleMin + (Row * Interval))) / Interval
-                        NewPoint = 391 - ((Row * 20) + (Balance * 20))
+                        Balance = (ActiveOpeningBalance - (ScaleMin + (GridLine * Interval))) / Interval
+                        NewPoint = 391 - ((GridLine * 20) + (Balance * 20))
                     Else
                         NewPoint = 391
                     End If
@@ -611,7 +612,7 @@ Partial Public Class Form1
                 StrLength = LabelString.Length
                 GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, 80 - (StrLength * 4), 147)
 
-                LabelValue = ScaleValue
+                LabelValue = ScaleMax
                 LabelString = Convert.ToString(LabelValue)
                 If LabelValue < 0 Then
                     LabelString = LabelString.Remove(0, 1)
@@ -624,18 +625,18 @@ Partial Public Class Form1
                 ' none, only the X marks the opening balance.
                 If NoOfTransactions > 0 Then
                     'draw zero line
-                    Row = 0
+                    GridLine = 0
                     Do
-                        If (0 < ScaleMin + (Row * Interval)) Or Row = 14 Then
+                        If (0 < ScaleMin + (GridLine * Interval)) Or GridLine = 14 Then
                             Exit Do
                         End If
-                        Row = Row + 1
+                        GridLine = GridLine + 1
                     Loop
                     ' This is the same mapping applied to a balance of 0, and it reduces to 391 +
                     ' 20 * ScaleMin / Interval. Example: ScaleMin -32 and Interval 21 put the zero
                     ' line near y 360.5.
-                    Balance = (ScaleMin + (Row * Interval)) / Interval
-                    NewPoint = 391 - ((Row * 20) - (Balance * 20))
+                    Balance = (ScaleMin + (GridLine * Interval)) / Interval
+                    NewPoint = 391 - ((GridLine * 20) - (Balance * 20))
 
                     ' The dashes are 2 px long and repeat every 3 px, from just right of the
                     ' vertical axis to the last tick.
@@ -646,10 +647,10 @@ Partial Public Class Form1
                 End If
 
                 Xdate = 155
-                If BalCategory = "Negative" Then
-                    ArrayIndex = 97
+                If GraphType = "Negative" Then
+                    LabelY = 97
                 Else
-                    ArrayIndex = 397
+                    LabelY = 397
                 End If
 
                 If NoOfTransactions > 0 Then
@@ -663,59 +664,59 @@ Partial Public Class Form1
                         If OrderIndex = 1 Then
                             DateString = DisplayFullDate(DisplayArray(Col).DateYYYYMMDD)
                             DateString = DateString.Remove(DateString.Length - 4, 4)
-                            GraphicsChart.DrawString(DateString, smallFont, BlackBrush, Xdate - (DateString.Length * 2), ArrayIndex)
+                            GraphicsChart.DrawString(DateString, smallFont, BlackBrush, Xdate - (DateString.Length * 2), LabelY)
                         ElseIf OrderIndex = 2 Then
                             LabelString = ConvertAmount(DisplayArray(Col).Amount)
                             If DisplayArray(Col).Choice <> "Credit" Then
                                 LabelString = "(" & LabelString & ")"
                             End If
-                            GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), ArrayIndex)
+                            GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), LabelY)
                         Else
                             LabelString = DisplayArray(Col).Description
                             If LabelString.Length > 17 Then
                                 LabelString = LabelString.Remove(17, LabelString.Length - 17)
                             End If
-                            GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), ArrayIndex)
+                            GraphicsChart.DrawString(LabelString, smallFont, BlackBrush, Xdate - (LabelString.Length * 2), LabelY)
                         End If
                         'calculate graph point f
                         If DisplayArray(Col).Balance > 0 Then
-                            Row = 0
+                            GridLine = 0
                             Do
-                                If (DisplayArray(Col).Balance < ScaleMin + (Row * Interval)) Or Row = 14 Then
+                                If (DisplayArray(Col).Balance < ScaleMin + (GridLine * Interval)) Or GridLine = 14 Then
                                     Exit Do
                                 End If
-                                Row = Row + 1
+                                GridLine = GridLine + 1
                             Loop
-                            Balance = (DisplayArray(Col).Balance - (ScaleMin + (Row * Interval))) / Interval
-                            NewPoint = 391 - ((Row * 20) + (Balance * 20))
+                            Balance = (DisplayArray(Col).Balance - (ScaleMin + (GridLine * Interval))) / Interval
+                            NewPoint = 391 - ((GridLine * 20) + (Balance * 20))
                         ElseIf DisplayArray(Col).Balance < 0 Then
-                            Row = 0
+                            GridLine = 0
                             Do
-                                If (DisplayArray(Col).Balance < ScaleMin + (Row * Interval)) Or Row = 14 Then
+                                If (DisplayArray(Col).Balance < ScaleMin + (GridLine * Interval)) Or GridLine = 14 Then
                                     Exit Do
                                 End If
-                                Row = Row + 1
+                                GridLine = GridLine + 1
                             Loop
-                            Balance = (DisplayArray(Col).Balance - (ScaleMin + (Row * Interval))) / Interval
-                            NewPoint = 391 - ((Row * 20) + (Balance * 20))
+                            Balance = (DisplayArray(Col).Balance - (ScaleMin + (GridLine * Interval))) / Interval
+                            NewPoint = 391 - ((GridLine * 20) + (Balance * 20))
                         Else
                             ' A zero balance goes to the bottom axis when ScaleMin is 0, which in
                             ' this branch means every balance was zero. Otherwise it goes to the
                             ' zero line, computed the same way as the dashed line above.
                             If ScaleMin = 0 Then
                                 NewPoint = 391
-                            ElseIf ScaleValue = 0 Then
+                            ElseIf ScaleMax = 0 Then
                                 NewPoint = 111
                             Else
-                                Row = 0
+                                GridLine = 0
                                 Do
-                                    If (0 < ScaleMin + (Row * Interval)) Or Row = 14 Then
+                                    If (0 < ScaleMin + (GridLine * Interval)) Or GridLine = 14 Then
                                         Exit Do
                                     End If
-                                    Row = Row + 1
+                                    GridLine = GridLine + 1
                                 Loop
-                                Balance = (ScaleMin + (Row * Interval)) / Interval
-                                NewPoint = 391 - ((Row * 20) - (Balance * 20))
+                                Balance = (ScaleMin + (GridLine * Interval)) / Interval
+                                NewPoint = 391 - ((GridLine * 20) - (Balance * 20))
                             End If
                         End If
                         'draw graph line
@@ -734,43 +735,43 @@ Partial Public Class Form1
                     Next
                 End If
                 If (G3StartColumn + 8) > (FirstTransactionRow + NoOfTransactions - 1) Then
-                    GraphicsChart.DrawString("Opening Balance", smallFont, BlackBrush, Xdate - 36, ArrayIndex)
+                    GraphicsChart.DrawString("Opening Balance", smallFont, BlackBrush, Xdate - 36, LabelY)
                     LastYposn = NewPoint
                     If ActiveOpeningBalance > 0 Then
-                        Row = 0
+                        GridLine = 0
                         Do
-                            If (ActiveOpeningBalance < ScaleMin + (Row * Interval)) Or Row = 14 Then
+                            If (ActiveOpeningBalance < ScaleMin + (GridLine * Interval)) Or GridLine = 14 Then
                                 Exit Do
                             End If
-                            Row = Row + 1
+                            GridLine = GridLine + 1
                         Loop
-                        Balance = (ActiveOpeningBalance - (ScaleMin + (Row * Interval))) / Interval
-                        NewPoint = 391 - ((Row * 20) + (Balance * 20))
+                        Balance = (ActiveOpeningBalance - (ScaleMin + (GridLine * Interval))) / Interval
+                        NewPoint = 391 - ((GridLine * 20) + (Balance * 20))
                     ElseIf ActiveOpeningBalance < 0 Then
-                        Row = 0
+                        GridLine = 0
                         Do
-                            If (ActiveOpeningBalance < ScaleMin + (Row * Interval)) Or Row = 14 Then
+                            If (ActiveOpeningBalance < ScaleMin + (GridLine * Interval)) Or GridLine = 14 Then
                                 Exit Do
                             End If
-                            Row = Row + 1
+                            GridLine = GridLine + 1
                         Loop
-                        Balance = (ActiveOpeningBalance - (ScaleMin + (Row * Interval))) / Interval
-                        NewPoint = 391 - ((Row * 20) + (Balance * 20))
+                        Balance = (ActiveOpeningBalance - (ScaleMin + (GridLine * Interval))) / Interval
+                        NewPoint = 391 - ((GridLine * 20) + (Balance * 20))
                     Else
                         If ScaleMin = 0 Then
                             NewPoint = 391
-                        ElseIf ScaleValue = 0 Then
+                        ElseIf ScaleMax = 0 Then
                             NewPoint = 111
                         Else
-                            Row = 0
+                            GridLine = 0
                             Do
-                                If (0 < ScaleMin + (Row * Interval)) Or Row = 14 Then
+                                If (0 < ScaleMin + (GridLine * Interval)) Or GridLine = 14 Then
                                     Exit Do
                                 End If
-                                Row = Row + 1
+                                GridLine = GridLine + 1
                             Loop
-                            Balance = (ScaleMin + (Row * Interval)) / Interval
-                            NewPoint = 391 - ((Row * 20) - (Balance * 20))
+                            Balance = (ScaleMin + (GridLine * Interval)) / Interval
+                            NewPoint = 391 - ((GridLine * 20) - (Balance * 20))
                         End If
                     End If
                     ' The X goes at x 149 here, against 148 in the other two branches.

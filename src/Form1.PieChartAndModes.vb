@@ -66,21 +66,21 @@ Partial Public Class Form1
             GraphicsChart.DrawEllipse(ColourBlack, 310, 100, 300, 300)
 
             Dim i As Integer
-            Dim MaxSmallTransactions As Integer
+            Dim EndLine As Integer
             Dim TotalAmount As Single
-            Dim StartDegreesUR, SweepsUR As Single
+            Dim StartDegrees, SweepDegrees As Single
             Dim LocationKey As Integer
             Dim ColourIndex As Integer
 
-            'Calculate the maximum number of small transactions.
+            'Calculate the last row of the pie, at most ten rows from the first.
             If FirstTransactionRow + 9 > FirstTransactionRow + NoOfTransactions - 1 Then
-                MaxSmallTransactions = FirstTransactionRow + NoOfTransactions - 1
+                EndLine = FirstTransactionRow + NoOfTransactions - 1
             Else
-                MaxSmallTransactions = FirstTransactionRow + 9
+                EndLine = FirstTransactionRow + 9
             End If
 
-            'Calculate the total amount of the small transactions
-            For i = FirstTransactionRow To MaxSmallTransactions
+            'Calculate the total amount of the rows in the pie
+            For i = FirstTransactionRow To EndLine
                 ' TotalAmount must cover exactly the same rows as the drawing loop below, or the
                 ' sweeps will not close the circle.
                 TotalAmount = TotalAmount + CDbl(DisplayArray(i).Amount)
@@ -89,12 +89,12 @@ Partial Public Class Form1
             ColourIndex = 0
             ' GDI+ measures angles clockwise from the positive x-axis, so -90 starts the first
             ' slice at twelve o'clock. Each later slice starts where the previous one ended.
-            StartDegreesUR = -90
+            StartDegrees = -90
             ' Key entries start at y 130 and step down 20 pixels each. The tenth entry sits at
             ' 310, inside the white panel, which ends at 428.
             LocationKey = 130
 
-            For i = FirstTransactionRow To MaxSmallTransactions
+            For i = FirstTransactionRow To EndLine
 
                 s = DisplayArray(i).Description
                 ' Descriptions are cut to 30 characters to keep each key label short beside the
@@ -104,15 +104,15 @@ Partial Public Class Form1
                 End If
 
                 'Calculate the relative magnitudes of 
-                SweepsUR = CSng(CDbl(DisplayArray(i).Amount) / TotalAmount * 360)
-                GraphicsChart.DrawPie(ColourBlack, 310, 100, 300, 300, StartDegreesUR, SweepsUR)
-                GraphicsChart.FillPie(ColourArray(ColourIndex), 310, 100, 300, 300, StartDegreesUR, SweepsUR)
+                SweepDegrees = CSng(CDbl(DisplayArray(i).Amount) / TotalAmount * 360)
+                GraphicsChart.DrawPie(ColourBlack, 310, 100, 300, 300, StartDegrees, SweepDegrees)
+                GraphicsChart.FillPie(ColourArray(ColourIndex), 310, 100, 300, 300, StartDegrees, SweepDegrees)
                 GraphicsChart.FillRectangle(ColourArray(ColourIndex), 710, LocationKey, 5, 5)
                 GraphicsChart.DrawString(s, AmountFont, BlackBrush, 720, LocationKey)
                 ColourIndex = ColourIndex + 1
-                ' StartDegreesUR is advanced by the same single-precision sweep that was drawn, so
+                ' StartDegrees is advanced by the same single-precision sweep that was drawn, so
                 ' consecutive slices meet without gaps.
-                StartDegreesUR = StartDegreesUR + SweepsUR
+                StartDegrees = StartDegrees + SweepDegrees
                 LocationKey = LocationKey + 20
             Next
 

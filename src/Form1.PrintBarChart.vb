@@ -8,34 +8,34 @@ Partial Public Class Form1
 
 Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintGraph2.PrintPage
 
-    Dim PageOneBrush As New SolidBrush(Color.Black)
-    Dim ZeroLineBrush As New SolidBrush(Color.Red)
+    Dim BlackBrush As New SolidBrush(Color.Black)
+    Dim RedBrush As New SolidBrush(Color.Red)
     Dim WhiteBrush As New SolidBrush(Color.White)
     Dim GreenBrush As New SolidBrush(Color.Green)
 
     Dim Index As Integer = FirstTransactionRow
-    Dim I, J, K, L, M, N, Z As Integer
-    Dim Max, Min, Value, OX As Single
-    Dim GraphType, Graph2, StrDate, StrDesc As String
-    Dim MonthGraphLimit, ZeroPoint, XCord, Display, OY As Integer
+    Dim I, J, GridLine, LabelValue, M, N, Interval As Integer
+    Dim Max, Min, Value, YPosition As Single
+    Dim GraphType, LabelString, StrDate, StrDesc As String
+    Dim ScaleMax, ScaleMin, XCord, XAxisY, LabelY As Integer
 
     'Header
 
-    OX = 50
+    YPosition = 50
     If OrderIndex = 1 Then
-        e.Graphics.DrawString("Bar Chart - ordered by Date", New Font("Arial", 14, FontStyle.Bold), PageOneBrush, 450, OX)
+        e.Graphics.DrawString("Bar Chart - ordered by Date", New Font("Arial", 14, FontStyle.Bold), BlackBrush, 450, YPosition)
     Else
         If OrderIndex = 2 Then
-            e.Graphics.DrawString("Bar Chart - ordered by Amount", New Font("Arial", 14, FontStyle.Bold), PageOneBrush, 445, OX)
+            e.Graphics.DrawString("Bar Chart - ordered by Amount", New Font("Arial", 14, FontStyle.Bold), BlackBrush, 445, YPosition)
         Else
             ' Any OrderIndex other than 1 or 2 gets the alphabetical title, and the alphabetical
             ' labels further down.
-            e.Graphics.DrawString("Bar Chart - ordered Alphabetically", New Font("Arial", 14, FontStyle.Bold), PageOneBrush, 425, OX)
+            e.Graphics.DrawString("Bar Chart - ordered Alphabetically", New Font("Arial", 14, FontStyle.Bold), BlackBrush, 425, YPosition)
         End If
     End If
     ' Any page after the first has PrintNextLine past FirstTransactionRow.
     If PrintNextLine > Index Then
-        e.Graphics.DrawString("continued .....", New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 900, OX + 3)
+        e.Graphics.DrawString("continued .....", New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 900, YPosition + 3)
     End If
 
 
@@ -61,52 +61,52 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
         Next I
 
         If Max <= 0 Then
-            MonthGraphLimit = 0
+            ScaleMax = 0
         Else
             ' Int(Max) + 1 puts the top strictly above Max, even when Max is a whole number.
-            MonthGraphLimit = Int(Max) + 1
+            ScaleMax = Int(Max) + 1
         End If
 
         If Min >= 0 Then
-            ZeroPoint = 0
+            ScaleMin = 0
         Else
             ' Int rounds toward negative infinity, so a Min of -250.5 gives -251 and then -252,
             ' strictly below Min.
-            ZeroPoint = Int(Min) - 1
+            ScaleMin = Int(Min) - 1
         End If
 
 
         ' A Max of exactly 0 with a negative Min counts as Negative, and a Min of exactly 0 with a
         ' positive Max counts as Positive. Anything else, including all zeros, is Mixed.
-        If ZeroPoint < 0 And MonthGraphLimit = 0 Then          'SECTION 1
+        If ScaleMin < 0 And ScaleMax = 0 Then          'SECTION 1
             GraphType = "Negative"
-            Value = MonthGraphLimit - ZeroPoint
-            ' Z is the number of units per grid interval. The axis has 14 intervals of 20 units,
-            ' from 391 up to 111. Int(Value / 14) + 1 makes 14 * Z strictly larger than the range
-            ' and keeps Z at least 1, so the divisions by Z below never divide by zero. Example:
-            ' Min -250.5 gives ZeroPoint -252, Z = Int(18) + 1 = 19, and the axis runs from -266
-            ' to 0.
-            Z = Int(Value / 14) + 1
-            ZeroPoint = MonthGraphLimit - Z * 14
+            Value = ScaleMax - ScaleMin
+            ' Interval is the number of units per grid interval. The axis has 14 intervals of 20
+            ' units, from 391 up to 111. Int(Value / 14) + 1 makes 14 * Interval strictly larger
+            ' than the range and keeps Interval at least 1, so the divisions by Interval below never
+            ' divide by zero. Example: Min -250.5 gives ScaleMin -252, Interval = Int(18) + 1 = 19,
+            ' and the axis runs from -266 to 0.
+            Interval = Int(Value / 14) + 1
+            ScaleMin = ScaleMax - Interval * 14
 
 
-        ElseIf ZeroPoint = 0 And MonthGraphLimit > 0 Then      'SECTION 2
+        ElseIf ScaleMin = 0 And ScaleMax > 0 Then      'SECTION 2
             GraphType = "Positive"
-            Value = MonthGraphLimit
-            ' Example: Max 300.2 gives MonthGraphLimit 301, then Z = Int(21.5) + 1 = 22, and the
+            Value = ScaleMax
+            ' Example: Max 300.2 gives ScaleMax 301, then Interval = Int(21.5) + 1 = 22, and the
             ' axis is stretched to run from 0 to 308.
-            Z = Int(Value / 14) + 1
-            MonthGraphLimit = ZeroPoint + Z * 14
+            Interval = Int(Value / 14) + 1
+            ScaleMax = ScaleMin + Interval * 14
 
         Else   ' if there is both a positive and a negative value of the balance
             GraphType = "Mixed"
-            Value = MonthGraphLimit + ZeroPoint * -1
-            ' Example: Min -50 and Max 100 give ZeroPoint -51 and MonthGraphLimit 101, so Value is
-            ' 152, Z is 11 and the top becomes 103. When every balance is exactly zero, both
-            ' bounds are 0, neither earlier test matches, and this branch runs with Z = 1 and an
-            ' axis of 0 to 14.
-            Z = Int(Value / 14) + 1
-            MonthGraphLimit = ZeroPoint + Z * 14
+            Value = ScaleMax + ScaleMin * -1
+            ' Example: Min -50 and Max 100 give ScaleMin -51 and ScaleMax 101, so Value is 152,
+            ' Interval is 11 and the top becomes 103. When every balance is exactly zero, both
+            ' bounds are 0, neither earlier test matches, and this branch runs with Interval = 1 and
+            ' an axis of 0 to 14.
+            Interval = Int(Value / 14) + 1
+            ScaleMax = ScaleMin + Interval * 14
         End If
 
 
@@ -115,129 +115,129 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
         If GraphType = "Negative" Then
 
             ' Zero is at the top of this axis, so the baseline sits on the highest gridline and
-            ' its slot ticks straddle it. The labels go above it at OY 97.
-            Display = 111
-            e.Graphics.FillRectangle(PageOneBrush, 90, Display, 955, 2)               ' horizontal line across the page
-            e.Graphics.FillRectangle(PageOneBrush, 155, Display - 3, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 235, Display - 3, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 315, Display - 3, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 395, Display - 3, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 475, Display - 3, 2, 5)            ' display squares at the end of the lines across the page
-            e.Graphics.FillRectangle(PageOneBrush, 555, Display - 3, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 635, Display - 3, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 715, Display - 3, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 795, Display - 3, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 875, Display - 3, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 955, Display - 3, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 1035, Display - 3, 2, 5)
+            ' its slot ticks straddle it. The labels go above it at LabelY 97.
+            XAxisY = 111
+            e.Graphics.FillRectangle(BlackBrush, 90, XAxisY, 955, 2)               ' horizontal line across the page
+            e.Graphics.FillRectangle(BlackBrush, 155, XAxisY - 3, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 235, XAxisY - 3, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 315, XAxisY - 3, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 395, XAxisY - 3, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 475, XAxisY - 3, 2, 5)            ' display squares at the end of the lines across the page
+            e.Graphics.FillRectangle(BlackBrush, 555, XAxisY - 3, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 635, XAxisY - 3, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 715, XAxisY - 3, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 795, XAxisY - 3, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 875, XAxisY - 3, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 955, XAxisY - 3, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 1035, XAxisY - 3, 2, 5)
 
-            e.Graphics.DrawString("B", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 211)    'display the word 'balance' 
-            e.Graphics.DrawString("a", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 221)    'vertically down the page
-            e.Graphics.DrawString("l", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 231)
-            e.Graphics.DrawString("a", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 241)
-            e.Graphics.DrawString("n", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 251)
-            e.Graphics.DrawString("c", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 261)
-            e.Graphics.DrawString("e", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 271)
+            e.Graphics.DrawString("B", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 211)    'display the word 'balance' 
+            e.Graphics.DrawString("a", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 221)    'vertically down the page
+            e.Graphics.DrawString("l", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 231)
+            e.Graphics.DrawString("a", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 241)
+            e.Graphics.DrawString("n", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 251)
+            e.Graphics.DrawString("c", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 261)
+            e.Graphics.DrawString("e", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 271)
 
             ' The zero line at 111 doubles as the top marker, so the markers here start one
             ' interval lower, at 131.
-            e.Graphics.FillRectangle(PageOneBrush, 90, 111, 2, 282)  'display the y axis
-            e.Graphics.FillRectangle(PageOneBrush, 87, 131, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 151, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 171, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 191, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 211, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 231, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 251, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 271, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 291, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 311, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 331, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 351, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 371, 3, 2)    'y axis horizontal markers
-            e.Graphics.FillRectangle(PageOneBrush, 87, 391, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 90, 111, 2, 282)  'display the y axis
+            e.Graphics.FillRectangle(BlackBrush, 87, 131, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 151, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 171, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 191, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 211, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 231, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 251, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 271, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 291, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 311, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 331, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 351, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 371, 3, 2)    'y axis horizontal markers
+            e.Graphics.FillRectangle(BlackBrush, 87, 391, 3, 2)
 
             'create the y axis value labels
 
-            L = ZeroPoint
+            LabelValue = ScaleMin
             ' Negative labels lose their minus sign and are shown in parentheses. Labels sit on
-            ' every second gridline, 2 * Z apart, and four units above each line. The x position
-            ' of 80 - length * 4 roughly right-aligns them against the axis at 90.
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            ' every second gridline, 2 * Interval apart, and four units above each line. The x
+            ' position of 80 - length * 4 roughly right-aligns them against the axis at 90.
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 387)       'graph 1st line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 387)       'graph 1st line
 
-            L = ZeroPoint + Z * 2
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMin + Interval * 2
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 347)     'graph 2nd line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 347)     'graph 2nd line
 
-            L = ZeroPoint + Z * 4
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMin + Interval * 4
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 307)     'graph 3rd line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 307)     'graph 3rd line
 
-            L = ZeroPoint + Z * 6
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMin + Interval * 6
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 267)    'graph 4th line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 267)    'graph 4th line
 
-            L = ZeroPoint + Z * 8
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMin + Interval * 8
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 227)     'graph 5th line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 227)     'graph 5th line
 
-            L = ZeroPoint + Z * 10
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMin + Interval * 10
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 187)   'graph 6h line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 187)   'graph 6h line
 
-            L = ZeroPoint + Z * 12
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMin + Interval * 12
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 147)     'graph 7th line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 147)     'graph 7th line
 
-            L = MonthGraphLimit
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMax
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 107)     'graph 0th line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 107)     'graph 0th line
 
             'body 1
 
             XCord = 155 'the place to put the meaningful bar in the x direction on the screen
-            OY = 97  'the place to put the date in the y direction
+            LabelY = 97  'the place to put the date in the y direction
 
             If NoOfTransactions > 0 Then
 
@@ -257,15 +257,15 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
                         StrDate = DisplayPartDate(DisplayArray(I).DateYYYYMMDD)          'show just MMDD, ignoring the year
                         ' Subtracting two units per character roughly centres the label on the bar
                         ' at XCord.
-                        e.Graphics.DrawString(StrDate, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - StrDate.Length * 2, OY)
+                        e.Graphics.DrawString(StrDate, New Font("Arial", 7, FontStyle.Regular), BlackBrush, XCord - StrDate.Length * 2, LabelY)
                     Else
                         If OrderIndex = 2 Then                  'if the order is by amount
-                            Graph2 = ConvertAmount(DisplayArray(I).Amount)
+                            LabelString = ConvertAmount(DisplayArray(I).Amount)
                             ' Any Choice other than exactly "Credit" is shown in parentheses.
                             If DisplayArray(I).Choice <> "Credit" Then
-                                Graph2 = "(" + Graph2 + ")"
+                                LabelString = "(" + LabelString + ")"
                             End If
-                            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - Graph2.Length * 2, OY)
+                            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, XCord - LabelString.Length * 2, LabelY)
                         Else                                    'if the order is by description i.e. alphabetically 
                             StrDesc = DisplayArray(I).Description
                             ' A cap of 17 characters means the label starts no more than 34 units
@@ -273,30 +273,31 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
                             If StrDesc.Length > 17 Then 'if this description has more than 17 characters
                                 StrDesc = StrDesc.Remove(17, StrDesc.Length - 17)
                             End If
-                            e.Graphics.DrawString(StrDesc, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - StrDesc.Length * 2, OY)
+                            e.Graphics.DrawString(StrDesc, New Font("Arial", 7, FontStyle.Regular), BlackBrush, XCord - StrDesc.Length * 2, LabelY)
                         End If
                     End If
 
                     'draw the bar for the specified date of the account, when there is a negative balance
                     If DisplayArray(I).Balance < 0 Then
-                        K = 0
-                        ' K finds the first gridline strictly above the balance. The Value term is
-                        ' then a fraction between -1 and 0, so in effect OX = 391 - 20 * (balance
-                        ' - ZeroPoint) / Z. Example: with ZeroPoint -266 and Z 19, a balance of
-                        ' -100 stops at K 9 (gridline -95), Value is about -0.263 and OX is about
-                        ' 216. The K = 14 cap only bounds the loop, because every balance that fed
-                        ' Max and Min lies below ZeroPoint + 14 * Z.
-                        Do Until DisplayArray(I).Balance < ZeroPoint + K * Z Or K = 14
-                            K = K + 1
+                        GridLine = 0
+                        ' GridLine finds the first gridline strictly above the balance. The Value
+                        ' term is then a fraction between -1 and 0, so in effect YPosition = 391 -
+                        ' 20 * (balance - ScaleMin) / Interval. Example: with ScaleMin -266 and
+                        ' Interval 19, a balance of -100 stops at GridLine 9 (gridline -95), Value
+                        ' is about -0.263 and YPosition is about 216. The GridLine = 14 cap only
+                        ' bounds the loop, because every balance that fed Max and Min lies below
+                        ' ScaleMin + 14 * Interval.
+                        Do Until DisplayArray(I).Balance < ScaleMin + GridLine * Interval Or GridLine = 14
+                            GridLine = GridLine + 1
                         Loop
-                        Value = ((DisplayArray(I).Balance) - (ZeroPoint + K * Z)) / Z
-                        OX = 391 - (K * 20 + Value * 20)
+                        Value = ((DisplayArray(I).Balance) - (ScaleMin + GridLine * Interval)) / Interval
+                        YPosition = 391 - (GridLine * 20 + Value * 20)
                     Else
-                        OX = 113    'when the balance is 0 or more
+                        YPosition = 113    'when the balance is 0 or more
                     End If
                     ' Bars hang down from just under the zero line. A zero or positive balance
-                    ' gives OX 113, which draws a one-unit stub.
-                    e.Graphics.FillRectangle(ZeroLineBrush, XCord - 10, 113, 20, OX - 112)
+                    ' gives YPosition 113, which draws a one-unit stub.
+                    e.Graphics.FillRectangle(RedBrush, XCord - 10, 113, 20, YPosition - 112)
                     XCord = XCord + 80 'the width of each day of a transaction
 
                 Next
@@ -309,19 +310,19 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             If PrintNextLine + 11 > FirstTransactionRow + NoOfTransactions - 1 Then
 
                 'show the 'opening balance' bar
-                e.Graphics.DrawString("Opening Balance", New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - 36, OY)
+                e.Graphics.DrawString("Opening Balance", New Font("Arial", 7, FontStyle.Regular), BlackBrush, XCord - 36, LabelY)
 
                 If ActiveOpeningBalance < 0 Then
-                    K = 0
-                    Do Until ActiveOpeningBalance < ZeroPoint + K * Z Or K = 14
-                        K = K + 1
+                    GridLine = 0
+                    Do Until ActiveOpeningBalance < ScaleMin + GridLine * Interval Or GridLine = 14
+                        GridLine = GridLine + 1
                     Loop
-                    Value = (ActiveOpeningBalance - (ZeroPoint + K * Z)) / Z
-                    OX = 391 - (K * 20 + Value * 20)
+                    Value = (ActiveOpeningBalance - (ScaleMin + GridLine * Interval)) / Interval
+                    YPosition = 391 - (GridLine * 20 + Value * 20)
                 Else
-                    OX = 113
+                    YPosition = 113
                 End If
-                e.Graphics.FillRectangle(ZeroLineBrush, XCord - 10, 113, 20, OX - 112)
+                e.Graphics.FillRectangle(RedBrush, XCord - 10, 113, 20, YPosition - 112)
                 e.HasMorePages = False
 
             Else
@@ -337,96 +338,96 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
 
             ' Zero is at the bottom of this axis, so the baseline sits on the lowest gridline and
             ' the slot ticks hang below it.
-            Display = 392
-            e.Graphics.FillRectangle(PageOneBrush, 90, Display, 955, 2)               ' horizontal line across the page
-            e.Graphics.FillRectangle(PageOneBrush, 155, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 235, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 315, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 395, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 475, Display, 2, 5)                ' display squares at the end of the lines across the page
-            e.Graphics.FillRectangle(PageOneBrush, 555, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 635, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 715, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 795, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 875, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 955, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 1035, Display, 2, 5)
+            XAxisY = 392
+            e.Graphics.FillRectangle(BlackBrush, 90, XAxisY, 955, 2)               ' horizontal line across the page
+            e.Graphics.FillRectangle(BlackBrush, 155, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 235, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 315, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 395, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 475, XAxisY, 2, 5)                ' display squares at the end of the lines across the page
+            e.Graphics.FillRectangle(BlackBrush, 555, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 635, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 715, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 795, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 875, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 955, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 1035, XAxisY, 2, 5)
 
 
-            e.Graphics.DrawString("B", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 214)
-            e.Graphics.DrawString("a", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 224)       'display the word 'balance' 
-            e.Graphics.DrawString("l", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 234)       'vertically down the page
-            e.Graphics.DrawString("a", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 244)
-            e.Graphics.DrawString("n", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 254)
-            e.Graphics.DrawString("c", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 264)
-            e.Graphics.DrawString("e", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 274)
+            e.Graphics.DrawString("B", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 214)
+            e.Graphics.DrawString("a", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 224)       'display the word 'balance' 
+            e.Graphics.DrawString("l", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 234)       'vertically down the page
+            e.Graphics.DrawString("a", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 244)
+            e.Graphics.DrawString("n", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 254)
+            e.Graphics.DrawString("c", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 264)
+            e.Graphics.DrawString("e", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 274)
 
 
-            e.Graphics.FillRectangle(PageOneBrush, 90, 111, 2, 282)  'display the y axis
-            e.Graphics.FillRectangle(PageOneBrush, 87, 111, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 131, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 151, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 171, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 191, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 211, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 231, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 251, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 271, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 291, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 311, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 331, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 351, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 371, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 90, 111, 2, 282)  'display the y axis
+            e.Graphics.FillRectangle(BlackBrush, 87, 111, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 131, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 151, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 171, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 191, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 211, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 231, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 251, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 271, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 291, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 311, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 331, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 351, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 371, 3, 2)
 
 
 
             'create the y axis value labels
-            L = ZeroPoint
+            LabelValue = ScaleMin
             ' Every label on this axis is zero or more, so no parentheses are needed.
-            Graph2 = Convert.ToString(L)
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 387)         'graph zerothupwards
+            LabelString = Convert.ToString(LabelValue)
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 387)         'graph zerothupwards
 
-            L = ZeroPoint + Z * 2
-            Graph2 = Convert.ToString(L)
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 347)       'graph 1st line
+            LabelValue = ScaleMin + Interval * 2
+            LabelString = Convert.ToString(LabelValue)
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 347)       'graph 1st line
 
-            L = ZeroPoint + Z * 4
-            Graph2 = Convert.ToString(L)
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 307)        'graph 2nd line
+            LabelValue = ScaleMin + Interval * 4
+            LabelString = Convert.ToString(LabelValue)
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 307)        'graph 2nd line
 
-            L = ZeroPoint + Z * 6
-            Graph2 = Convert.ToString(L)
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 267)          'graph 3rd line
+            LabelValue = ScaleMin + Interval * 6
+            LabelString = Convert.ToString(LabelValue)
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 267)          'graph 3rd line
 
-            L = ZeroPoint + Z * 8
-            Graph2 = Convert.ToString(L)
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 227)        'graph 4th line
+            LabelValue = ScaleMin + Interval * 8
+            LabelString = Convert.ToString(LabelValue)
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 227)        'graph 4th line
 
-            L = ZeroPoint + Z * 10
-            Graph2 = Convert.ToString(L)
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 187)         'graph 5th line
+            LabelValue = ScaleMin + Interval * 10
+            LabelString = Convert.ToString(LabelValue)
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 187)         'graph 5th line
 
-            L = ZeroPoint + Z * 12
-            Graph2 = Convert.ToString(L)
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 147)         'graph 6th line
+            LabelValue = ScaleMin + Interval * 12
+            LabelString = Convert.ToString(LabelValue)
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 147)         'graph 6th line
 
-            L = MonthGraphLimit
-            Graph2 = Convert.ToString(L)
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 107)         'graph 7th line
+            LabelValue = ScaleMax
+            LabelString = Convert.ToString(LabelValue)
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 107)         'graph 7th line
 
 
             'body 2
 
             XCord = 155 'the place to put the meaningful bar in the x direction on the screen
-            OY = 397 'the place to put the date in the y direction
+            LabelY = 397 'the place to put the date in the y direction
 
             If NoOfTransactions > 0 Then
 
@@ -441,42 +442,42 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
                     If OrderIndex = 1 Then                      'if the order is by date
                         StrDate = DisplayFullDate(DisplayArray(I).DateYYYYMMDD)          'show the date without the year
                         StrDate = StrDate.Remove(StrDate.Length - 4, 4)
-                        e.Graphics.DrawString(StrDate, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - StrDate.Length * 2, OY)
+                        e.Graphics.DrawString(StrDate, New Font("Arial", 7, FontStyle.Regular), BlackBrush, XCord - StrDate.Length * 2, LabelY)
                     Else
                         If OrderIndex = 2 Then                  'if the order is by amount
-                            Graph2 = ConvertAmount(DisplayArray(I).Amount)
+                            LabelString = ConvertAmount(DisplayArray(I).Amount)
                             If DisplayArray(I).Choice <> "Credit" Then
-                                Graph2 = "(" + Graph2 + ")"
+                                LabelString = "(" + LabelString + ")"
                             End If
-                            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - Graph2.Length * 2, OY)
+                            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, XCord - LabelString.Length * 2, LabelY)
                         Else                                    'if the order is by description i.e. alphabetically 
                             StrDesc = DisplayArray(I).Description
                             If StrDesc.Length > 17 Then 'if this description has more than 17 characters
                                 StrDesc = StrDesc.Remove(17, StrDesc.Length - 17)
                             End If
-                            e.Graphics.DrawString(StrDesc, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - StrDesc.Length * 2, OY)
+                            e.Graphics.DrawString(StrDesc, New Font("Arial", 7, FontStyle.Regular), BlackBrush, XCord - StrDesc.Length * 2, LabelY)
                         End If
                     End If
 
                     'draw the bar for the specified date of the account, when there is positive value
                     If DisplayArray(I).Balance > 0 Then
-                        K = 0
-                        Do Until DisplayArray(I).Balance < ZeroPoint + K * Z Or K = 14
-                            K = K + 1
+                        GridLine = 0
+                        Do Until DisplayArray(I).Balance < ScaleMin + GridLine * Interval Or GridLine = 14
+                            GridLine = GridLine + 1
                         Loop
-                        Value = ((DisplayArray(I).Balance) - (ZeroPoint + K * Z)) / Z
-                        OX = 391 - (K * 20 + Value * 20)        'go up the ys axis
-                        ' Bars rise from OX down to the baseline at 392.
-                        e.Graphics.FillRectangle(ZeroLineBrush, XCord - 10, OX, 20, 392 - OX)
+                        Value = ((DisplayArray(I).Balance) - (ScaleMin + GridLine * Interval)) / Interval
+                        YPosition = 391 - (GridLine * 20 + Value * 20)        'go up the ys axis
+                        ' Bars rise from YPosition down to the baseline at 392.
+                        e.Graphics.FillRectangle(RedBrush, XCord - 10, YPosition, 20, 392 - YPosition)
                     Else
-                        K = 0
-                        Do Until 0 < ZeroPoint + K * Z Or K = 14
-                            K = K + 1
+                        GridLine = 0
+                        Do Until 0 < ScaleMin + GridLine * Interval Or GridLine = 14
+                            GridLine = GridLine + 1
                         Loop
-                        Value = ((0 - (ZeroPoint + K * Z))) / Z
-                        OX = 391 - (K * 20 + Value * 20)        'go up the ys axis
+                        Value = ((0 - (ScaleMin + GridLine * Interval))) / Interval
+                        YPosition = 391 - (GridLine * 20 + Value * 20)        'go up the ys axis
                         ' A zero balance in the Positive graph is drawn as a one-unit stub on 391.
-                        e.Graphics.FillRectangle(ZeroLineBrush, XCord - 10, 391, 20, 1)         'for zero amounts
+                        e.Graphics.FillRectangle(RedBrush, XCord - 10, 391, 20, 1)         'for zero amounts
                     End If
 
                     XCord = XCord + 80
@@ -486,21 +487,21 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             ' The page-end rule is the same as for the Negative graph.
             If PrintNextLine + 11 > FirstTransactionRow + NoOfTransactions - 1 Then
                 'showing the opening balance bar
-                e.Graphics.DrawString("Opening Balance", New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - 36, OY)
+                e.Graphics.DrawString("Opening Balance", New Font("Arial", 7, FontStyle.Regular), BlackBrush, XCord - 36, LabelY)
 
                 If ActiveOpeningBalance > 0 Then
-                    K = 0
-                    Do Until ActiveOpeningBalance < ZeroPoint + K * Z Or K = 14
-                        K = K + 1
+                    GridLine = 0
+                    Do Until ActiveOpeningBalance < ScaleMin + GridLine * Interval Or GridLine = 14
+                        GridLine = GridLine + 1
                     Loop
-                    Value = (ActiveOpeningBalance - (ZeroPoint + K * Z)) / Z
-                    OX = 391 - (K * 20 + Value * 20)        'go up the ys axis
+                    Value = (ActiveOpeningBalance - (ScaleMin + GridLine * Interval)) / Interval
+                    YPosition = 391 - (GridLine * 20 + Value * 20)        'go up the ys axis
 
-                    e.Graphics.FillRectangle(ZeroLineBrush, XCord - 10, OX, 20, 392 - OX)
+                    e.Graphics.FillRectangle(RedBrush, XCord - 10, YPosition, 20, 392 - YPosition)
 
                 Else
-                    OX = 391 - (K * 20 + Value * 20)        'go up the ys axis
-                    e.Graphics.FillRectangle(ZeroLineBrush, XCord - 10, 391, 20, 1)         'for zero amounts
+                    YPosition = 391 - (GridLine * 20 + Value * 20)        'go up the ys axis
+                    e.Graphics.FillRectangle(RedBrush, XCord - 10, 391, 20, 1)         'for zero amounts
                 End If
                 e.HasMorePages = False
             Else
@@ -511,154 +512,154 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             'draw THE 3rd graph (mixed graph) if a negative & positive value
         Else
 
-            Display = 392
+            XAxisY = 392
             ' The solid line at 392 is the bottom of the axis here, not zero. Zero is the green
             ' dotted line drawn below.
-            e.Graphics.FillRectangle(PageOneBrush, 90, Display, 955, 2)               ' horizontal line across the page
-            e.Graphics.FillRectangle(PageOneBrush, 155, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 235, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 315, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 395, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 475, Display, 2, 5)                ' display squares at the end of the lines across the page
-            e.Graphics.FillRectangle(PageOneBrush, 555, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 635, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 715, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 795, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 875, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 955, Display, 2, 5)
-            e.Graphics.FillRectangle(PageOneBrush, 1035, Display, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 90, XAxisY, 955, 2)               ' horizontal line across the page
+            e.Graphics.FillRectangle(BlackBrush, 155, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 235, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 315, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 395, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 475, XAxisY, 2, 5)                ' display squares at the end of the lines across the page
+            e.Graphics.FillRectangle(BlackBrush, 555, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 635, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 715, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 795, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 875, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 955, XAxisY, 2, 5)
+            e.Graphics.FillRectangle(BlackBrush, 1035, XAxisY, 2, 5)
 
-            e.Graphics.DrawString("B", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 211)
-            e.Graphics.DrawString("a", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 221)            'display the word 'balance' 
-            e.Graphics.DrawString("l", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 231)            'vertically down the page
-            e.Graphics.DrawString("a", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 241)
-            e.Graphics.DrawString("n", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 251)
-            e.Graphics.DrawString("c", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 261)
-            e.Graphics.DrawString("e", New Font("Arial", 10, FontStyle.Regular), PageOneBrush, 35, 271)
+            e.Graphics.DrawString("B", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 211)
+            e.Graphics.DrawString("a", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 221)            'display the word 'balance' 
+            e.Graphics.DrawString("l", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 231)            'vertically down the page
+            e.Graphics.DrawString("a", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 241)
+            e.Graphics.DrawString("n", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 251)
+            e.Graphics.DrawString("c", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 261)
+            e.Graphics.DrawString("e", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 271)
 
-            e.Graphics.FillRectangle(PageOneBrush, 90, 111, 2, 282)  'display the y axis
-            e.Graphics.FillRectangle(PageOneBrush, 87, 111, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 131, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 151, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 171, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 191, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 211, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 231, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 251, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 271, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 291, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 311, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 331, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 351, 3, 2)
-            e.Graphics.FillRectangle(PageOneBrush, 87, 371, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 90, 111, 2, 282)  'display the y axis
+            e.Graphics.FillRectangle(BlackBrush, 87, 111, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 131, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 151, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 171, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 191, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 211, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 231, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 251, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 271, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 291, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 311, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 331, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 351, 3, 2)
+            e.Graphics.FillRectangle(BlackBrush, 87, 371, 3, 2)
 
 
 
 
             'create the y axis value labels
-            L = ZeroPoint
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMin
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 387)        'graph Last line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 387)        'graph Last line
 
 
-            L = ZeroPoint + Z * 2
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMin + Interval * 2
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 347)         'graph(-ve) 2nd last line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 347)         'graph(-ve) 2nd last line
 
 
-            L = ZeroPoint + Z * 4
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMin + Interval * 4
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 307)        'graph(-ve) last 3rd line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 307)        'graph(-ve) last 3rd line
 
 
-            L = ZeroPoint + Z * 6
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMin + Interval * 6
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 267)        'graph(-ve) last 4th line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 267)        'graph(-ve) last 4th line
 
 
-            L = ZeroPoint + Z * 8
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMin + Interval * 8
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 227)       'graph(-ve) last 5th line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 227)       'graph(-ve) last 5th line
 
 
-            L = ZeroPoint + Z * 10
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMin + Interval * 10
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 187)       'graph(-ve) last 6th line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 187)       'graph(-ve) last 6th line
 
 
-            L = ZeroPoint + Z * 12
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMin + Interval * 12
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 147)       'graph(-ve) last 7th line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 147)       'graph(-ve) last 7th line
 
 
-            L = MonthGraphLimit
-            Graph2 = Convert.ToString(L)
-            If L < 0 Then
-                Graph2 = Graph2.Remove(0, 1)
-                Graph2 = "(" + Graph2 + ")"
+            LabelValue = ScaleMax
+            LabelString = Convert.ToString(LabelValue)
+            If LabelValue < 0 Then
+                LabelString = LabelString.Remove(0, 1)
+                LabelString = "(" + LabelString + ")"
             End If
-            I = Graph2.Length
-            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, 80 - I * 4, 107)       'graph(+ve) last line
+            I = LabelString.Length
+            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - I * 4, 107)       'graph(+ve) last line
 
 
             If NoOfTransactions > 0 Then
                 ' determine the 0 line horizontal across the graph (for the remaining bars)
 
-                K = 0
-                Do Until 0 < ZeroPoint + K * Z Or K = 14
-                    K = K + 1
+                GridLine = 0
+                Do Until 0 < ScaleMin + GridLine * Interval Or GridLine = 14
+                    GridLine = GridLine + 1
                 Loop
-                ' This is the same mapping as a bar with a balance of 0, so OX = 391 + 20 *
-                ' ZeroPoint / Z. Example: with ZeroPoint -51 and Z 11, the loop stops at K 5
-                ' (gridline 4), Value is about 0.364 and OX is about 298.
-                Value = ((ZeroPoint + K * Z)) / Z
-                OX = 391 - (K * 20 - Value * 20)        'go up the ys axis
+                ' This is the same mapping as a bar with a balance of 0, so YPosition = 391 + 20 *
+                ' ScaleMin / Interval. Example: with ScaleMin -51 and Interval 11, the loop stops at
+                ' GridLine 5 (gridline 4), Value is about 0.364 and YPosition is about 298.
+                Value = ((ScaleMin + GridLine * Interval)) / Interval
+                YPosition = 391 - (GridLine * 20 - Value * 20)        'go up the ys axis
                 ' M holds the zero line as a whole number and every bar on this page is measured
                 ' from it, including the opening balance bar. It is only set when there are
                 ' transactions.
-                M = CInt(OX)
+                M = CInt(YPosition)
 
-                e.Graphics.DrawString("zero", New Font("Arial", 7, FontStyle.Regular), GreenBrush, 92, OX)
+                e.Graphics.DrawString("zero", New Font("Arial", 7, FontStyle.Regular), GreenBrush, 92, YPosition)
 
                 ' Dashes 2 units wide, placed every 3 units, give a dotted zero line across all
                 ' twelve slots.
                 For I = 91 To 1035 Step 3
-                    e.Graphics.FillRectangle(GreenBrush, I, OX, 2, 1)
+                    e.Graphics.FillRectangle(GreenBrush, I, YPosition, 2, 1)
                 Next
 
             End If
@@ -667,9 +668,9 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             XCord = 155 'the place to put the meaningful bar in the x direction on the screen
 
             If GraphType = "Negative" Then
-                OY = 97 'the place to put the date in the y direction (negative)
+                LabelY = 97 'the place to put the date in the y direction (negative)
             Else
-                OY = 397 'the place to put the date in the y direction (positive)
+                LabelY = 397 'the place to put the date in the y direction (positive)
             End If
 
             If NoOfTransactions > 0 Then
@@ -687,17 +688,17 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
 
                         StrDate = DisplayFullDate(DisplayArray(I).DateYYYYMMDD)
                         StrDate = StrDate.Remove(StrDate.Length - 4, 4)
-                        e.Graphics.DrawString(StrDate, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - StrDate.Length * 2, OY)
+                        e.Graphics.DrawString(StrDate, New Font("Arial", 7, FontStyle.Regular), BlackBrush, XCord - StrDate.Length * 2, LabelY)
 
                     Else
 
                         If OrderIndex = 2 Then                  'if the order is by amount
-                            Graph2 = ConvertAmount(DisplayArray(I).Amount)
+                            LabelString = ConvertAmount(DisplayArray(I).Amount)
 
                             If DisplayArray(I).Choice <> "Credit" Then
-                                Graph2 = "(" + Graph2 + ")"
+                                LabelString = "(" + LabelString + ")"
                             End If
-                            e.Graphics.DrawString(Graph2, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - Graph2.Length * 2, OY)
+                            e.Graphics.DrawString(LabelString, New Font("Arial", 7, FontStyle.Regular), BlackBrush, XCord - LabelString.Length * 2, LabelY)
 
                         Else                                    'if the order is by description i.e. alphabetically 
                             StrDesc = DisplayArray(I).Description
@@ -705,7 +706,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
                             If StrDesc.Length > 17 Then 'if this description has more than 17 characters
                                 StrDesc = StrDesc.Remove(17, StrDesc.Length - 17)
                             End If
-                            e.Graphics.DrawString(StrDesc, New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - StrDesc.Length * 2, OY)
+                            e.Graphics.DrawString(StrDesc, New Font("Arial", 7, FontStyle.Regular), BlackBrush, XCord - StrDesc.Length * 2, LabelY)
                         End If
                     End If
 
@@ -713,29 +714,29 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
                     If DisplayArray(I).Balance > 0 Then
 
 
-                        K = 0
-                        Do Until DisplayArray(I).Balance < ZeroPoint + K * Z Or K = 14
-                            K = K + 1
+                        GridLine = 0
+                        Do Until DisplayArray(I).Balance < ScaleMin + GridLine * Interval Or GridLine = 14
+                            GridLine = GridLine + 1
                         Loop
-                        Value = ((DisplayArray(I).Balance) - (ZeroPoint + K * Z)) / Z
-                        OX = 391 - (K * 20 + Value * 20)        'go up the ys axis
+                        Value = ((DisplayArray(I).Balance) - (ScaleMin + GridLine * Interval)) / Interval
+                        YPosition = 391 - (GridLine * 20 + Value * 20)        'go up the ys axis
                         ' Positive bars are measured down to M rather than to the baseline at 392.
-                        e.Graphics.FillRectangle(ZeroLineBrush, XCord - 10, OX, 20, M - OX) 'upper graph (positive bar)
+                        e.Graphics.FillRectangle(RedBrush, XCord - 10, YPosition, 20, M - YPosition) 'upper graph (positive bar)
 
                     Else
                         If DisplayArray(I).Balance < 0 Then
 
-                            K = 0
-                            Do Until DisplayArray(I).Balance < ZeroPoint + K * Z Or K = 14
-                                K = K + 1
+                            GridLine = 0
+                            Do Until DisplayArray(I).Balance < ScaleMin + GridLine * Interval Or GridLine = 14
+                                GridLine = GridLine + 1
                             Loop
-                            Value = ((DisplayArray(I).Balance) - (ZeroPoint + K * Z)) / Z
-                            OX = 391 - (K * 20 + Value * 20)        'go up the ys axis
+                            Value = ((DisplayArray(I).Balance) - (ScaleMin + GridLine * Interval)) / Interval
+                            YPosition = 391 - (GridLine * 20 + Value * 20)        'go up the ys axis
                             ' Negative bars start one unit below the zero line, so they never
                             ' overlap the positive bars that end on M.
-                            e.Graphics.FillRectangle(ZeroLineBrush, XCord - 10, M + 1, 20, OX - M) 'lower graph (negative bar)
+                            e.Graphics.FillRectangle(RedBrush, XCord - 10, M + 1, 20, YPosition - M) 'lower graph (negative bar)
                         Else
-                            e.Graphics.FillRectangle(ZeroLineBrush, XCord - 10, M, 20, 1)         'for zero amounts
+                            e.Graphics.FillRectangle(RedBrush, XCord - 10, M, 20, 1)         'for zero amounts
                         End If
                     End If
 
@@ -748,34 +749,34 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
             If PrintNextLine + 11 > FirstTransactionRow + NoOfTransactions - 1 Then
 
                 'showing the opening balance bar
-                e.Graphics.DrawString("Opening Balance", New Font("Arial", 7, FontStyle.Regular), PageOneBrush, XCord - 36, OY)
+                e.Graphics.DrawString("Opening Balance", New Font("Arial", 7, FontStyle.Regular), BlackBrush, XCord - 36, LabelY)
 
                 ' The opening balance bar uses the same mapping as the transaction bars, measured
                 ' against M.
                 If ActiveOpeningBalance > 0 Then
-                    K = 0
-                    Do Until ActiveOpeningBalance < ZeroPoint + K * Z Or K = 14
-                        K = K + 1
+                    GridLine = 0
+                    Do Until ActiveOpeningBalance < ScaleMin + GridLine * Interval Or GridLine = 14
+                        GridLine = GridLine + 1
                     Loop
-                    Value = (ActiveOpeningBalance - (ZeroPoint + K * Z)) / Z
-                    OX = 391 - (K * 20 + Value * 20)        'go up the ys axis
+                    Value = (ActiveOpeningBalance - (ScaleMin + GridLine * Interval)) / Interval
+                    YPosition = 391 - (GridLine * 20 + Value * 20)        'go up the ys axis
 
-                    e.Graphics.FillRectangle(ZeroLineBrush, XCord - 10, OX, 20, M - OX)     'positive opening bar
+                    e.Graphics.FillRectangle(RedBrush, XCord - 10, YPosition, 20, M - YPosition)     'positive opening bar
                 Else
                     If ActiveOpeningBalance < 0 Then                                        'negative opening bar
-                        K = 0
-                        Do Until ActiveOpeningBalance < ZeroPoint + K * Z Or K = 14
-                            K = K + 1
+                        GridLine = 0
+                        Do Until ActiveOpeningBalance < ScaleMin + GridLine * Interval Or GridLine = 14
+                            GridLine = GridLine + 1
                         Loop
-                        Value = (ActiveOpeningBalance - (ZeroPoint + K * Z)) / Z        'go up from zero level
-                        OX = 391 - (K * 20 + Value * 20)
-                        e.Graphics.FillRectangle(ZeroLineBrush, XCord - 10, M + 1, 20, OX - M)
+                        Value = (ActiveOpeningBalance - (ScaleMin + GridLine * Interval)) / Interval        'go up from zero level
+                        YPosition = 391 - (GridLine * 20 + Value * 20)
+                        e.Graphics.FillRectangle(RedBrush, XCord - 10, M + 1, 20, YPosition - M)
 
                     ElseIf NoOfTransactions = 0 Then                                        'if there are no transactions
-                        e.Graphics.FillRectangle(ZeroLineBrush, XCord - 10, 391, 20, 1)
+                        e.Graphics.FillRectangle(RedBrush, XCord - 10, 391, 20, 1)
 
                     Else                                                                    'if opening value is 0.00
-                        e.Graphics.FillRectangle(ZeroLineBrush, XCord - 10, M, 20, 1)
+                        e.Graphics.FillRectangle(RedBrush, XCord - 10, M, 20, 1)
                     End If
                 End If
                 e.HasMorePages = False
@@ -786,8 +787,8 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
 
         End If
     End If
-    PageOneBrush.Dispose()
-    ZeroLineBrush.Dispose()
+    BlackBrush.Dispose()
+    RedBrush.Dispose()
     WhiteBrush.Dispose()
     GreenBrush.Dispose()
 End Sub

@@ -18,26 +18,27 @@ Partial Public Class Form1
         Dim Cnt As Integer      ' counter for transaction lines
         Dim TempText As String
         Dim A As Integer        ' TempText length
-        Dim P2 As Integer       ' to be x value for final balance
-        Dim I As Integer        ' to be x value for an intermediate balance
-        Dim J As Integer        ' to be y value for the transaction line
-        Dim RisingNegative As Single    ' number of pixels up or down for each £
-        Dim RisingPositive As Single    ' number of pixels up or down for each £
+        Dim SlotX As Integer    ' x value of the current transaction slot
+        Dim GridLine As Integer ' first division line above a balance
+        Dim LabelY As Integer   ' y value for the slot labels
+        Dim Fraction As Single  ' part of a division between a balance and its division line
+        Dim Slope As Single     ' slope of current segment
         Dim Lowest As Single    ' minimum £ value
         Dim Highest As Single   ' maximum £ value
-        Dim Num1 As Integer
+        Dim LabelValue As Integer
         Dim SecondY As Single   ' y value for ending point of current segment
         Dim Description As String   ' holds description for graph
-        Dim LineBufferControl As Single
-        Dim NoOfDots As Integer
-        Dim Y As Integer
+        Dim GraphType As String
+        Dim HeadingY As Single
+        Dim Interval As Integer
+        Dim X As Integer
         Dim PrintLastTrans As Integer   ' last transaction line on this page
 
         Dim LineFromTable As Integer
         Dim Balance As Single
-        Dim Zerox As Integer
-        Dim FinalGraphT As Integer
-        Dim YAfterTN1 As Single
+        Dim ScaleMax As Integer
+        Dim ScaleMin As Integer
+        Dim XAxisY As Single
         Dim Y1 As Single
 
         ' ******************** end of dims
@@ -52,22 +53,22 @@ Partial Public Class Form1
         LineFromTable = FirstTransactionRow
 
         ' start the Y coords at 50
-        LineBufferControl = 50
+        HeadingY = 50
 
         ' put the graph heading in place
         If OrderIndex = 1 Then
-            e.Graphics.DrawString("Line Graph - ordered by Date", New Font("Arial", 14, FontStyle.Bold), BlackBrush, 450, LineBufferControl)
+            e.Graphics.DrawString("Line Graph - ordered by Date", New Font("Arial", 14, FontStyle.Bold), BlackBrush, 450, HeadingY)
         ElseIf OrderIndex = 2 Then
-            e.Graphics.DrawString("Line Graph - ordered by Amount", New Font("Arial", 14, FontStyle.Bold), BlackBrush, 445, LineBufferControl)
+            e.Graphics.DrawString("Line Graph - ordered by Amount", New Font("Arial", 14, FontStyle.Bold), BlackBrush, 445, HeadingY)
         Else
-            e.Graphics.DrawString("Line Graph - ordered Alphabetically", New Font("Arial", 14, FontStyle.Bold), BlackBrush, 425, LineBufferControl)
+            e.Graphics.DrawString("Line Graph - ordered Alphabetically", New Font("Arial", 14, FontStyle.Bold), BlackBrush, 425, HeadingY)
         End If
 
         ' put for each further page
         If PrintNextLine > LineFromTable Then
             ' Shown only once PrintNextLine has moved past the first transaction row, that is, on
             ' the second and later pages.
-            e.Graphics.DrawString("continued .....", New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 900, LineBufferControl + 3)
+            e.Graphics.DrawString("continued .....", New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 900, HeadingY + 3)
         End If
 
         If NoOfAccounts > 0 Then
@@ -94,78 +95,78 @@ Partial Public Class Form1
             Next Cnt
             ' ******************************** 
 
-            ' set Highest to zero if whole range lies below zero
+            ' set ScaleMax to zero if whole range lies below zero
             If Highest <= 0 Then
-                Zerox = 0
+                ScaleMax = 0
             Else
                 ' Int rounds down, so this leaves at least one unit of headroom above the highest
                 ' balance: 300.2 gives 301, and so does 300.
-                Zerox = Int(Highest) + 1
+                ScaleMax = Int(Highest) + 1
             End If
 
-            ' set Lowest to Zero if whole range lies above zero
+            ' set ScaleMin to zero if whole range lies above zero
             If Lowest >= 0 Then
-                FinalGraphT = 0
+                ScaleMin = 0
             Else
                 ' Int rounds down, so the floor sits at least one unit below the lowest balance:
                 ' -250.4 gives -252 and -5 gives -6.
-                FinalGraphT = Int(Lowest) - 1
+                ScaleMin = Int(Lowest) - 1
             End If
 
             ' work out the scale of the vertical axis
-            If FinalGraphT < 0 And Zerox = 0 Then
+            If ScaleMin < 0 And ScaleMax = 0 Then
                 ' The vertical axis has 14 divisions of 20 px, from y 391 at the bottom to y 111
-                ' at the top. NoOfDots is the amount per division, rounded up so that 14 divisions
-                ' cover the range. Example: a floor of -252 gives NoOfDots = Int(252 / 14) + 1 =
+                ' at the top. Interval is the amount per division, rounded up so that 14 divisions
+                ' cover the range. Example: a floor of -252 gives Interval = Int(252 / 14) + 1 =
                 ' 19 and a new floor of -266, with zero at the top.
-                Description = "Negative"
-                Balance = Zerox - FinalGraphT
-                NoOfDots = Int((Balance / 14)) + 1
-                FinalGraphT = Zerox - (NoOfDots * 14)
-            ElseIf FinalGraphT = 0 And Zerox > 0 Then
-                ' Example: a top of 301 gives NoOfDots = Int(301 / 14) + 1 = 22 and a new top of
+                GraphType = "Negative"
+                Balance = ScaleMax - ScaleMin
+                Interval = Int((Balance / 14)) + 1
+                ScaleMin = ScaleMax - (Interval * 14)
+            ElseIf ScaleMin = 0 And ScaleMax > 0 Then
+                ' Example: a top of 301 gives Interval = Int(301 / 14) + 1 = 22 and a new top of
                 ' 308, with zero at the bottom.
-                Description = "Positive"
-                Balance = Zerox
-                NoOfDots = Int((Balance / 14)) + 1
-                Zerox = FinalGraphT + (NoOfDots * 14)
+                GraphType = "Positive"
+                Balance = ScaleMax
+                Interval = Int((Balance / 14)) + 1
+                ScaleMax = ScaleMin + (Interval * 14)
             Else
                 ' This branch is also taken when every balance is exactly zero. The range is then
-                ' 0, NoOfDots becomes 1 and the top becomes 14. Example of a true mix: top 101 and
-                ' floor -51 give a range of 152, NoOfDots = 11 and a new top of -51 + 154 = 103;
+                ' 0, Interval becomes 1 and the top becomes 14. Example of a true mix: top 101 and
+                ' floor -51 give a range of 152, Interval = 11 and a new top of -51 + 154 = 103;
                 ' the floor stays fixed.
-                Description = "Mixed"
-                Balance = (Zerox + (FinalGraphT * -1))
-                NoOfDots = Int((Balance / 14)) + 1
-                Zerox = FinalGraphT + (NoOfDots * 14)
+                GraphType = "Mixed"
+                Balance = (ScaleMax + (ScaleMin * -1))
+                Interval = Int((Balance / 14)) + 1
+                ScaleMax = ScaleMin + (Interval * 14)
             End If
 
             ' draw down vertical axis
             ' ***********************
-            If Description = "Negative" Then
+            If GraphType = "Negative" Then
 
 
                 ' Every balance is at or below zero here, so the horizontal axis marks zero at the
                 ' top of the plot. Its ticks and the slot labels sit above it. The twelve ticks,
                 ' from x 155 to 1035 in steps of 80, match the twelve transaction slots on a page.
-                YAfterTN1 = 111
+                XAxisY = 111
 
                 ' draw horizontal axis
-                e.Graphics.FillRectangle(BlackBrush, 90, YAfterTN1, 955, 2)
+                e.Graphics.FillRectangle(BlackBrush, 90, XAxisY, 955, 2)
 
                 ' draw the sub-division lines on horizontal axis
-                e.Graphics.FillRectangle(BlackBrush, 155, YAfterTN1 - 3, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 235, YAfterTN1 - 3, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 315, YAfterTN1 - 3, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 395, YAfterTN1 - 3, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 475, YAfterTN1 - 3, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 555, YAfterTN1 - 3, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 635, YAfterTN1 - 3, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 715, YAfterTN1 - 3, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 795, YAfterTN1 - 3, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 875, YAfterTN1 - 3, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 955, YAfterTN1 - 3, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 1035, YAfterTN1 - 3, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 155, XAxisY - 3, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 235, XAxisY - 3, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 315, XAxisY - 3, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 395, XAxisY - 3, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 475, XAxisY - 3, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 555, XAxisY - 3, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 635, XAxisY - 3, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 715, XAxisY - 3, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 795, XAxisY - 3, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 875, XAxisY - 3, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 955, XAxisY - 3, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 1035, XAxisY - 3, 2, 5)
 
                 ' The word "Balance" is drawn one letter per 10 px down the left margin so that it
                 ' reads vertically.
@@ -197,12 +198,12 @@ Partial Public Class Form1
                 e.Graphics.FillRectangle(BlackBrush, 87, 391, 3, 2)
 
                 ' put in the values for the division lines on vertical axis
-                Num1 = FinalGraphT
+                LabelValue = ScaleMin
                 ' Labels go on every second division, from y 387 for the bottom line at 391 up to
-                ' y 107 for the top line at 111. Each step adds 2 × NoOfDots to the floor.
+                ' y 107 for the top line at 111. Each step adds 2 × Interval to the floor.
                 ' Negative values lose their minus sign and are shown in brackets.
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
@@ -211,65 +212,65 @@ Partial Public Class Form1
                 ' about 4 px per character.
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 387)
 
-                Num1 = FinalGraphT + (NoOfDots * 2)
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMin + (Interval * 2)
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 347)
 
-                Num1 = FinalGraphT + (NoOfDots * 4)
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMin + (Interval * 4)
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 307)
 
-                Num1 = FinalGraphT + (NoOfDots * 6)
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMin + (Interval * 6)
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 267)
 
-                Num1 = FinalGraphT + (NoOfDots * 8)
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMin + (Interval * 8)
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 227)
 
-                Num1 = FinalGraphT + (NoOfDots * 10)
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMin + (Interval * 10)
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 187)
 
-                Num1 = FinalGraphT + (NoOfDots * 12)
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMin + (Interval * 12)
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 147)
 
-                ' After rescaling, Zerox equals FinalGraphT + 14 × NoOfDots, so this label falls
+                ' After rescaling, ScaleMax equals ScaleMin + 14 × Interval, so this label falls
                 ' on the top division.
-                Num1 = Zerox
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMax
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
@@ -281,8 +282,8 @@ Partial Public Class Form1
 
                 ' Set starting X coord and Y coord
 
-                P2 = 155
-                J = 97
+                SlotX = 155
+                LabelY = 97
 
                 ' start real work of matching each transaction to it's position on the graph
                 ' if there are transactions for this account
@@ -301,9 +302,9 @@ Partial Public Class Form1
 
                     For Cnt = PrintNextLine To PrintLastTrans
                         If OrderIndex = 1 Then
-                            ' P2 - 2 × length roughly centres the label on its slot's tick.
+                            ' SlotX - 2 × length roughly centres the label on its slot's tick.
                             TempText = DisplayPartDate(DisplayArray(Cnt).DateYYYYMMDD)
-                            e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - (TempText.Length * 2), J)
+                            e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, SlotX - (TempText.Length * 2), LabelY)
                         ElseIf OrderIndex = 2 Then
                             TempText = ConvertAmount(DisplayArray(Cnt).Amount)
                             ' Anything other than a "Credit" is put in brackets, in the same way
@@ -311,7 +312,7 @@ Partial Public Class Form1
                             If Not DisplayArray(Cnt).Choice = "Credit" Then
                                 TempText = "(" & TempText & ")"
                             End If
-                            e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - (TempText.Length * 2), J)
+                            e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, SlotX - (TempText.Length * 2), LabelY)
                         Else
                             Description = DisplayArray(Cnt).Description
                             ' At about 4 px per character, 17 characters keep a description to
@@ -319,20 +320,20 @@ Partial Public Class Form1
                             If Description.Length > 17 Then
                                 Description = Description.Remove(17, Description.Length - 17)
                             End If
-                            e.Graphics.DrawString(Description, New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - (Description.Length * 2), J)
+                            e.Graphics.DrawString(Description, New Font("Arial", 7, FontStyle.Regular), BlackBrush, SlotX - (Description.Length * 2), LabelY)
                         End If
 
                         If CDbl(DisplayArray(Cnt).Balance) < 0 Then
-                            I = 0
-                            ' Finds the first division line above the balance, stopping at the
-                            ' 14th. With the fraction worked out below, this comes to Y1 = 391 -
-                            ' 20 × (balance - floor) / NoOfDots. Example: floor -266, NoOfDots 19
-                            ' and balance -100 give I = 9, a fraction of -5/19 and Y1 ≈ 216.3.
-                            Do Until CDbl(DisplayArray(Cnt).Balance) < FinalGraphT + (I * NoOfDots) Or I = 14
-                                I = I + 1
+                            GridLine = 0
+                            ' Finds the first division line above the balance, stopping at the 14th.
+                            ' With the fraction worked out below, this comes to Y1 = 391 - 20 ×
+                            ' (balance - floor) / Interval. Example: floor -266, Interval 19 and
+                            ' balance -100 give GridLine = 9, a fraction of -5/19 and Y1 ≈ 216.3.
+                            Do Until CDbl(DisplayArray(Cnt).Balance) < ScaleMin + (GridLine * Interval) Or GridLine = 14
+                                GridLine = GridLine + 1
                             Loop
-                            RisingNegative = (CDbl(DisplayArray(Cnt).Balance) - (FinalGraphT + (I * NoOfDots))) / NoOfDots
-                            Y1 = 391 - ((I * 20) + (RisingNegative * 20))
+                            Fraction = (CDbl(DisplayArray(Cnt).Balance) - (ScaleMin + (GridLine * Interval))) / Interval
+                            Y1 = 391 - ((GridLine * 20) + (Fraction * 20))
                         Else
                             ' A zero or positive balance is pinned to the top line, where zero
                             ' sits in this case.
@@ -342,20 +343,20 @@ Partial Public Class Form1
                         ' determine starting y coord
                         ' if the line start is not from the base then
                         If Not Cnt = PrintNextLine Then
-                            ' Joins the previous point at x P2 - 80 to this one with 81 one-pixel
+                            ' Joins the previous point at x SlotX - 80 to this one with 81 one-pixel
                             ' dots, moving y by a fixed step per pixel. The first row of each page
                             ' has no earlier point on the page, so it only sets the start.
-                            RisingPositive = (SecondY - Y1) / 80
-                            For Y = P2 - 80 To P2
-                                e.Graphics.FillRectangle(RedBrush, Y, SecondY, 1, 1)
-                                SecondY = SecondY - RisingPositive
-                            Next Y
+                            Slope = (SecondY - Y1) / 80
+                            For X = SlotX - 80 To SlotX
+                                e.Graphics.FillRectangle(RedBrush, X, SecondY, 1, 1)
+                                SecondY = SecondY - Slope
+                            Next X
                         Else
                             SecondY = Y1
                         End If
 
                         ' reset for end of transaction
-                        P2 = P2 + 80
+                        SlotX = SlotX + 80
                     Next Cnt
 
                 End If
@@ -363,7 +364,7 @@ Partial Public Class Form1
                 ' decide if wholly or partially printed
                 If PrintNextLine + 11 > FirstTransactionRow + NoOfTransactions - 1 Then
                     ' draw the date column
-                    e.Graphics.DrawString("Opening Balance", New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - 36, J)
+                    e.Graphics.DrawString("Opening Balance", New Font("Arial", 7, FontStyle.Regular), BlackBrush, SlotX - 36, LabelY)
                     ' draw the last point line segment
                     SecondY = Y1
 
@@ -374,12 +375,12 @@ Partial Public Class Form1
                     ' moves the opening balance, which needs a thirteenth slot, to a following
                     ' page.
                     If ActiveOpeningBalance < 0 Then
-                        I = 0
-                        Do Until ActiveOpeningBalance < FinalGraphT + (I * NoOfDots) Or I = 14
-                            I = I + 1
+                        GridLine = 0
+                        Do Until ActiveOpeningBalance < ScaleMin + (GridLine * Interval) Or GridLine = 14
+                            GridLine = GridLine + 1
                         Loop
-                        RisingNegative = (ActiveOpeningBalance - (FinalGraphT + (I * NoOfDots))) / NoOfDots
-                        Y1 = 391 - ((I * 20) + (RisingNegative * 20))
+                        Fraction = (ActiveOpeningBalance - (ScaleMin + (GridLine * Interval))) / Interval
+                        Y1 = 391 - ((GridLine * 20) + (Fraction * 20))
                     Else
                         Y1 = 111
                     End If
@@ -387,14 +388,14 @@ Partial Public Class Form1
                     ' With no transaction on the page, only the opening balance is shown, as a red X
                     ' near the first tick. Raising it by 7 px brings the 10-point mark onto the point.
                     If PrintNextLine > FirstTransactionRow + NoOfTransactions - 1 Then    ' no transaction on this page
-                        P2 = 148
-                        e.Graphics.DrawString("X", New Font("Arial", 10, FontStyle.Regular), RedBrush, P2, Y1 - 7)
+                        SlotX = 148
+                        e.Graphics.DrawString("X", New Font("Arial", 10, FontStyle.Regular), RedBrush, SlotX, Y1 - 7)
                     Else
-                        RisingPositive = (SecondY - Y1) / 80
-                        For Y = P2 - 80 To P2
-                            e.Graphics.FillRectangle(RedBrush, Y, SecondY, 1, 1)
-                            SecondY = SecondY - RisingPositive
-                        Next Y
+                        Slope = (SecondY - Y1) / 80
+                        For X = SlotX - 80 To SlotX
+                            e.Graphics.FillRectangle(RedBrush, X, SecondY, 1, 1)
+                            SecondY = SecondY - Slope
+                        Next X
                     End If
 
                     ' No further pages follow this one.
@@ -408,29 +409,29 @@ Partial Public Class Form1
 
 
 
-            ElseIf Description = "Positive" Then
+            ElseIf GraphType = "Positive" Then
 
                 ' draw vertical axis up
 
                 ' draw horizontal axis
-                YAfterTN1 = 392
+                XAxisY = 392
                 ' Zero is the bottom of the plot here, so the axis sits at y 392, with its ticks
                 ' and the slot labels below it.
-                e.Graphics.FillRectangle(BlackBrush, 90, YAfterTN1, 955, 2)
+                e.Graphics.FillRectangle(BlackBrush, 90, XAxisY, 955, 2)
 
                 ' draw the sub-division lines on horizontal axis
-                e.Graphics.FillRectangle(BlackBrush, 155, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 235, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 315, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 395, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 475, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 555, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 635, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 715, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 795, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 875, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 955, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 1035, YAfterTN1, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 155, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 235, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 315, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 395, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 475, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 555, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 635, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 715, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 795, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 875, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 955, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 1035, XAxisY, 2, 5)
 
 
                 e.Graphics.DrawString("B", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 214)
@@ -462,51 +463,51 @@ Partial Public Class Form1
 
 
                 ' put in the values for the division lines on vertical axis
-                Num1 = FinalGraphT
+                LabelValue = ScaleMin
                 ' The floor is 0 in this case, so no label is negative and none needs brackets.
-                TempText = Convert.ToString(Num1)
+                TempText = Convert.ToString(LabelValue)
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 387)
 
-                Num1 = FinalGraphT + (NoOfDots * 2)
-                TempText = Convert.ToString(Num1)
+                LabelValue = ScaleMin + (Interval * 2)
+                TempText = Convert.ToString(LabelValue)
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 347)
 
-                Num1 = FinalGraphT + (NoOfDots * 4)
-                TempText = Convert.ToString(Num1)
+                LabelValue = ScaleMin + (Interval * 4)
+                TempText = Convert.ToString(LabelValue)
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 307)
 
-                Num1 = FinalGraphT + (NoOfDots * 6)
-                TempText = Convert.ToString(Num1)
+                LabelValue = ScaleMin + (Interval * 6)
+                TempText = Convert.ToString(LabelValue)
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 267)
 
-                Num1 = FinalGraphT + (NoOfDots * 8)
-                TempText = Convert.ToString(Num1)
+                LabelValue = ScaleMin + (Interval * 8)
+                TempText = Convert.ToString(LabelValue)
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 227)
 
-                Num1 = FinalGraphT + (NoOfDots * 10)
-                TempText = Convert.ToString(Num1)
+                LabelValue = ScaleMin + (Interval * 10)
+                TempText = Convert.ToString(LabelValue)
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 187)
 
-                Num1 = FinalGraphT + (NoOfDots * 12)
-                TempText = Convert.ToString(Num1)
+                LabelValue = ScaleMin + (Interval * 12)
+                TempText = Convert.ToString(LabelValue)
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 147)
 
-                Num1 = Zerox
-                TempText = Convert.ToString(Num1)
+                LabelValue = ScaleMax
+                TempText = Convert.ToString(LabelValue)
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 107)
                 ' *****************************
 
 
-                P2 = 155
-                J = 397
+                SlotX = 155
+                LabelY = 397
                 If NoOfTransactions > 0 Then
 
                     If PrintNextLine + 11 >= FirstTransactionRow + NoOfTransactions - 1 Then
@@ -520,32 +521,32 @@ Partial Public Class Form1
                         If OrderIndex = 1 Then
                             TempText = DisplayFullDate(DisplayArray(Cnt).DateYYYYMMDD)       ' date value
                             TempText = TempText.Remove(TempText.Length - 4, 4)
-                            e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - (TempText.Length * 2), J)
+                            e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, SlotX - (TempText.Length * 2), LabelY)
                         ElseIf OrderIndex = 2 Then
                             TempText = ConvertAmount(DisplayArray(Cnt).Amount)
                             If Not DisplayArray(Cnt).Choice = "Credit" Then
                                 TempText = "(" & TempText & ")"
                             End If
-                            e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - (TempText.Length * 2), J)
+                            e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, SlotX - (TempText.Length * 2), LabelY)
                         Else
                             Description = DisplayArray(Cnt).Description
                             If Description.Length > 17 Then
                                 Description = Description.Remove(17, Description.Length - 17)
                             End If
-                            e.Graphics.DrawString(Description, New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - (Description.Length * 2), J)
+                            e.Graphics.DrawString(Description, New Font("Arial", 7, FontStyle.Regular), BlackBrush, SlotX - (Description.Length * 2), LabelY)
                         End If
 
                         ' Only positive balances are mapped here. Zero, which is the floor in this
                         ' case, and anything lower go to the bottom line at 391. Example: floor 0,
-                        ' NoOfDots 22 and balance 110 give I = 6, a fraction of -1 and Y1 = 291,
-                        ' five divisions up.
+                        ' Interval 22 and balance 110 give GridLine = 6, a fraction of -1 and Y1 =
+                        ' 291, five divisions up.
                         If CDbl(DisplayArray(Cnt).Balance) > 0 Then
-                            I = 0
-                            Do Until CDbl(DisplayArray(Cnt).Balance) < FinalGraphT + (I * NoOfDots) Or I = 14
-                                I = I + 1
+                            GridLine = 0
+                            Do Until CDbl(DisplayArray(Cnt).Balance) < ScaleMin + (GridLine * Interval) Or GridLine = 14
+                                GridLine = GridLine + 1
                             Loop
-                            RisingNegative = (CDbl(DisplayArray(Cnt).Balance) - (FinalGraphT + (I * NoOfDots))) / NoOfDots
-                            Y1 = 391 - ((I * 20) + (RisingNegative * 20))
+                            Fraction = (CDbl(DisplayArray(Cnt).Balance) - (ScaleMin + (GridLine * Interval))) / Interval
+                            Y1 = 391 - ((GridLine * 20) + (Fraction * 20))
                         Else
                             Y1 = 391
                         End If
@@ -554,18 +555,18 @@ Partial Public Class Form1
                         ' determine starting y coord
                         ' if the line start is not from the base then
                         If Not Cnt = PrintNextLine Then
-                            RisingPositive = (SecondY - Y1) / 80
-                            For Y = P2 - 80 To P2
-                                e.Graphics.FillRectangle(RedBrush, Y, SecondY, 1, 1)
-                                SecondY = SecondY - RisingPositive
-                            Next Y
+                            Slope = (SecondY - Y1) / 80
+                            For X = SlotX - 80 To SlotX
+                                e.Graphics.FillRectangle(RedBrush, X, SecondY, 1, 1)
+                                SecondY = SecondY - Slope
+                            Next X
                         Else
                             SecondY = Y1
                         End If
 
 
                         ' reset for end of transaction
-                        P2 = P2 + 80
+                        SlotX = SlotX + 80
                     Next Cnt
 
                 End If
@@ -573,30 +574,30 @@ Partial Public Class Form1
                 ' decide if wholly or partially printed
                 If PrintNextLine + 11 > FirstTransactionRow + NoOfTransactions - 1 Then
                     ' draw the date column
-                    e.Graphics.DrawString("Opening Balance", New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - 36, J)
+                    e.Graphics.DrawString("Opening Balance", New Font("Arial", 7, FontStyle.Regular), BlackBrush, SlotX - 36, LabelY)
                     ' draw the last point line segment
                     SecondY = Y1
 
                     If ActiveOpeningBalance > 0 Then
-                        I = 0
-                        Do Until ActiveOpeningBalance < FinalGraphT + (I * NoOfDots) Or I = 14
-                            I = I + 1
+                        GridLine = 0
+                        Do Until ActiveOpeningBalance < ScaleMin + (GridLine * Interval) Or GridLine = 14
+                            GridLine = GridLine + 1
                         Loop
-                        RisingNegative = (ActiveOpeningBalance - (FinalGraphT + (I * NoOfDots))) / NoOfDots
-                        Y1 = 391 - ((I * 20) + (RisingNegative * 20))
+                        Fraction = (ActiveOpeningBalance - (ScaleMin + (GridLine * Interval))) / Interval
+                        Y1 = 391 - ((GridLine * 20) + (Fraction * 20))
                     Else
                         Y1 = 391
                     End If
 
                     If PrintNextLine > FirstTransactionRow + NoOfTransactions - 1 Then    ' no transaction on this page
-                        P2 = 148
-                        e.Graphics.DrawString("X", New Font("Arial", 10, FontStyle.Regular), RedBrush, P2, Y1 - 7)
+                        SlotX = 148
+                        e.Graphics.DrawString("X", New Font("Arial", 10, FontStyle.Regular), RedBrush, SlotX, Y1 - 7)
                     Else
-                        RisingPositive = (SecondY - Y1) / 80
-                        For Y = P2 - 80 To P2
-                            e.Graphics.FillRectangle(RedBrush, Y, SecondY, 1, 1)
-                            SecondY = SecondY - RisingPositive
-                        Next Y
+                        Slope = (SecondY - Y1) / 80
+                        For X = SlotX - 80 To SlotX
+                            e.Graphics.FillRectangle(RedBrush, X, SecondY, 1, 1)
+                            SecondY = SecondY - Slope
+                        Next X
                     End If
 
                     e.HasMorePages = False
@@ -613,24 +614,24 @@ Partial Public Class Form1
                 ' draw vertical axis up
 
                 ' draw horizontal axis
-                YAfterTN1 = 392
+                XAxisY = 392
                 ' In this case the horizontal axis marks the floor, not zero. Zero is marked
                 ' separately by the dotted green line.
-                e.Graphics.FillRectangle(BlackBrush, 90, YAfterTN1, 955, 2)
+                e.Graphics.FillRectangle(BlackBrush, 90, XAxisY, 955, 2)
 
                 ' draw the sub-division lines on horizontal axis
-                e.Graphics.FillRectangle(BlackBrush, 155, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 235, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 315, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 395, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 475, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 555, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 635, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 715, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 795, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 875, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 955, YAfterTN1, 2, 5)
-                e.Graphics.FillRectangle(BlackBrush, 1035, YAfterTN1, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 155, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 235, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 315, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 395, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 475, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 555, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 635, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 715, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 795, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 875, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 955, XAxisY, 2, 5)
+                e.Graphics.FillRectangle(BlackBrush, 1035, XAxisY, 2, 5)
 
 
                 e.Graphics.DrawString("B", New Font("Arial", 10, FontStyle.Regular), BlackBrush, 35, 211)
@@ -661,72 +662,72 @@ Partial Public Class Form1
                 e.Graphics.FillRectangle(BlackBrush, 87, 371, 3, 2)
 
                 ' put in the values for the division lines on vertical axis
-                Num1 = FinalGraphT
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMin
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 387)
 
-                Num1 = FinalGraphT + (NoOfDots * 2)
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMin + (Interval * 2)
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 347)
 
-                Num1 = FinalGraphT + (NoOfDots * 4)
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMin + (Interval * 4)
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 307)
 
-                Num1 = FinalGraphT + (NoOfDots * 6)
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMin + (Interval * 6)
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 267)
 
-                Num1 = FinalGraphT + (NoOfDots * 8)
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMin + (Interval * 8)
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 227)
 
-                Num1 = FinalGraphT + (NoOfDots * 10)
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMin + (Interval * 10)
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 187)
 
-                Num1 = FinalGraphT + (NoOfDots * 12)
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMin + (Interval * 12)
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
                 A = TempText.Length
                 e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, 80 - (A * 4), 147)
 
-                Num1 = Zerox
-                TempText = Convert.ToString(Num1)
-                If Num1 < 0 Then
+                LabelValue = ScaleMax
+                TempText = Convert.ToString(LabelValue)
+                If LabelValue < 0 Then
                     TempText = TempText.Remove(0, 1)
                     TempText = "(" & TempText & ")"
                 End If
@@ -737,28 +738,28 @@ Partial Public Class Form1
                 ' draw zero line
                 If NoOfTransactions > 0 Then
                     ' Applies the same mapping to zero, which reduces to Y1 = 391 + 20 × floor /
-                    ' NoOfDots. Example: floor -51 and NoOfDots 11 give I = 5 and Y1 ≈ 298.3. The
-                    ' zero line is drawn only when the account has transactions.
-                    I = 0
-                    Do Until 0 < FinalGraphT + (I * NoOfDots) Or I = 14
-                        I = I + 1
+                    ' Interval. Example: floor -51 and Interval 11 give GridLine = 5 and Y1 ≈ 298.3.
+                    ' The zero line is drawn only when the account has transactions.
+                    GridLine = 0
+                    Do Until 0 < ScaleMin + (GridLine * Interval) Or GridLine = 14
+                        GridLine = GridLine + 1
                     Loop
-                    RisingNegative = ((FinalGraphT + (I * NoOfDots)) / NoOfDots)
-                    Y1 = 391 - ((I * 20) - (RisingNegative * 20))
+                    Fraction = ((ScaleMin + (GridLine * Interval)) / Interval)
+                    Y1 = 391 - ((GridLine * 20) - (Fraction * 20))
                     e.Graphics.DrawString("zero", New Font("Arial", 7, FontStyle.Regular), GreenBrush, 92, Y1)
                     ' draw it dotted
-                    For Y = 91 To 1035 Step 3
+                    For X = 91 To 1035 Step 3
                         ' Draws 2 px dashes every 3 px, from just right of the vertical axis to
                         ' the last tick at 1035.
-                        e.Graphics.FillRectangle(GreenBrush, Y, Y1, 2, 1)
-                    Next Y
+                        e.Graphics.FillRectangle(GreenBrush, X, Y1, 2, 1)
+                    Next X
                 End If
 
-                P2 = 155
-                If Description = "Negative" Then
-                    J = 97
+                SlotX = 155
+                If GraphType = "Negative" Then
+                    LabelY = 97
                 Else
-                    J = 397
+                    LabelY = 397
                 End If
                 If NoOfTransactions > 0 Then
 
@@ -773,119 +774,119 @@ Partial Public Class Form1
                         If OrderIndex = 1 Then
                             TempText = DisplayFullDate(DisplayArray(Cnt).DateYYYYMMDD)       ' date value
                             TempText = TempText.Remove(TempText.Length - 4, 4)
-                            e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - (TempText.Length * 2), J)
+                            e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, SlotX - (TempText.Length * 2), LabelY)
                         ElseIf OrderIndex = 2 Then
                             TempText = ConvertAmount(DisplayArray(Cnt).Amount)
                             If Not DisplayArray(Cnt).Choice = "Credit" Then
                                 TempText = "(" & TempText & ")"
                             End If
-                            e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - (TempText.Length * 2), J)
+                            e.Graphics.DrawString(TempText, New Font("Arial", 7, FontStyle.Regular), BlackBrush, SlotX - (TempText.Length * 2), LabelY)
                         Else
                             Description = DisplayArray(Cnt).Description
                             If Description.Length > 17 Then
                                 Description = Description.Remove(17, Description.Length - 17)
                             End If
-                            e.Graphics.DrawString(Description, New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - (Description.Length * 2), J)
+                            e.Graphics.DrawString(Description, New Font("Arial", 7, FontStyle.Regular), BlackBrush, SlotX - (Description.Length * 2), LabelY)
                         End If
 
                         ' Positive and negative balances use the same mapping; this split exists
                         ' only so that zero can be handled separately.
                         If CDbl(DisplayArray(Cnt).Balance) > 0 Then
-                            I = 0
-                            Do Until CDbl(DisplayArray(Cnt).Balance) < FinalGraphT + (I * NoOfDots) Or I = 14
-                                I = I + 1
+                            GridLine = 0
+                            Do Until CDbl(DisplayArray(Cnt).Balance) < ScaleMin + (GridLine * Interval) Or GridLine = 14
+                                GridLine = GridLine + 1
                             Loop
-                            RisingNegative = (CDbl(DisplayArray(Cnt).Balance) - (FinalGraphT + (I * NoOfDots))) / NoOfDots
-                            Y1 = 391 - ((I * 20) + (RisingNegative * 20))
+                            Fraction = (CDbl(DisplayArray(Cnt).Balance) - (ScaleMin + (GridLine * Interval))) / Interval
+                            Y1 = 391 - ((GridLine * 20) + (Fraction * 20))
                         ElseIf CDbl(DisplayArray(Cnt).Balance) < 0 Then
-                            I = 0
-                            Do Until CDbl(DisplayArray(Cnt).Balance) < FinalGraphT + (I * NoOfDots) Or I = 14
-                                I = I + 1
+                            GridLine = 0
+                            Do Until CDbl(DisplayArray(Cnt).Balance) < ScaleMin + (GridLine * Interval) Or GridLine = 14
+                                GridLine = GridLine + 1
                             Loop
-                            RisingNegative = (CDbl(DisplayArray(Cnt).Balance) - (FinalGraphT + (I * NoOfDots))) / NoOfDots
-                            Y1 = 391 - ((I * 20) + (RisingNegative * 20))
+                            Fraction = (CDbl(DisplayArray(Cnt).Balance) - (ScaleMin + (GridLine * Interval))) / Interval
+                            Y1 = 391 - ((GridLine * 20) + (Fraction * 20))
                         Else
                             ' A zero balance goes to the bottom when the floor is 0 and to the top
                             ' when the top is 0. Otherwise it goes to the zero line, worked out as
                             ' above.
-                            If 0 = FinalGraphT Then
+                            If 0 = ScaleMin Then
                                 Y1 = 391
-                            ElseIf 0 = Zerox Then
+                            ElseIf 0 = ScaleMax Then
                                 Y1 = 111
                             Else
-                                I = 0
-                                Do Until 0 < FinalGraphT + (I * NoOfDots) Or I = 14
-                                    I = I + 1
+                                GridLine = 0
+                                Do Until 0 < ScaleMin + (GridLine * Interval) Or GridLine = 14
+                                    GridLine = GridLine + 1
                                 Loop
-                                RisingNegative = ((FinalGraphT + (I * NoOfDots)) / NoOfDots)
-                                Y1 = 391 - ((I * 20) - (RisingNegative * 20))
+                                Fraction = ((ScaleMin + (GridLine * Interval)) / Interval)
+                                Y1 = 391 - ((GridLine * 20) - (Fraction * 20))
                             End If
                         End If
 
                         ' determine starting y coord
                         ' if the line start is not from the base then
                         If Not Cnt = PrintNextLine Then
-                            RisingPositive = (SecondY - Y1) / 80
-                            For Y = P2 - 80 To P2
-                                e.Graphics.FillRectangle(RedBrush, Y, SecondY, 1, 1)
-                                SecondY = SecondY - RisingPositive
-                            Next Y
+                            Slope = (SecondY - Y1) / 80
+                            For X = SlotX - 80 To SlotX
+                                e.Graphics.FillRectangle(RedBrush, X, SecondY, 1, 1)
+                                SecondY = SecondY - Slope
+                            Next X
                         Else
                             SecondY = Y1
                         End If
 
                         ' reset for end of transaction
-                        P2 = P2 + 80
+                        SlotX = SlotX + 80
                     Next Cnt
                 End If
 
                 ' decide if wholly or partially printed
                 If PrintNextLine + 11 > FirstTransactionRow + NoOfTransactions - 1 Then
                     ' draw the date column
-                    e.Graphics.DrawString("Opening Balance", New Font("Arial", 7, FontStyle.Regular), BlackBrush, P2 - 36, J)
+                    e.Graphics.DrawString("Opening Balance", New Font("Arial", 7, FontStyle.Regular), BlackBrush, SlotX - 36, LabelY)
                     ' draw the last point line segment
                     SecondY = Y1
 
                     ' The opening balance uses the same three-way mapping as the transaction
                     ' points.
                     If ActiveOpeningBalance > 0 Then
-                        I = 0
-                        Do Until ActiveOpeningBalance < FinalGraphT + (I * NoOfDots) Or I = 14
-                            I = I + 1
+                        GridLine = 0
+                        Do Until ActiveOpeningBalance < ScaleMin + (GridLine * Interval) Or GridLine = 14
+                            GridLine = GridLine + 1
                         Loop
-                        RisingNegative = (ActiveOpeningBalance - (FinalGraphT + (I * NoOfDots))) / NoOfDots
-                        Y1 = 391 - ((I * 20) + (RisingNegative * 20))
+                        Fraction = (ActiveOpeningBalance - (ScaleMin + (GridLine * Interval))) / Interval
+                        Y1 = 391 - ((GridLine * 20) + (Fraction * 20))
                     ElseIf ActiveOpeningBalance < 0 Then
-                        I = 0
-                        Do Until ActiveOpeningBalance < FinalGraphT + (I * NoOfDots) Or I = 14
-                            I = I + 1
+                        GridLine = 0
+                        Do Until ActiveOpeningBalance < ScaleMin + (GridLine * Interval) Or GridLine = 14
+                            GridLine = GridLine + 1
                         Loop
-                        RisingNegative = (ActiveOpeningBalance - (FinalGraphT + (I * NoOfDots))) / NoOfDots
-                        Y1 = 391 - ((I * 20) + (RisingNegative * 20))
+                        Fraction = (ActiveOpeningBalance - (ScaleMin + (GridLine * Interval))) / Interval
+                        Y1 = 391 - ((GridLine * 20) + (Fraction * 20))
                     Else
-                        If 0 = FinalGraphT Then
+                        If 0 = ScaleMin Then
                             Y1 = 391
-                        ElseIf 0 = Zerox Then
+                        ElseIf 0 = ScaleMax Then
                             Y1 = 111
                         Else
-                            I = 0
-                            Do Until 0 < FinalGraphT + (I * NoOfDots) Or I = 14
-                                I = I + 1
+                            GridLine = 0
+                            Do Until 0 < ScaleMin + (GridLine * Interval) Or GridLine = 14
+                                GridLine = GridLine + 1
                             Loop
-                            RisingNegative = ((FinalGraphT + (I * NoOfDots)) / NoOfDots)
-                            Y1 = 391 - ((I * 20) - (RisingNegative * 20))
+                            Fraction = ((ScaleMin + (GridLine * Interval)) / Interval)
+                            Y1 = 391 - ((GridLine * 20) - (Fraction * 20))
                         End If
                     End If
 
                     If PrintNextLine > FirstTransactionRow + NoOfTransactions - 1 Then    ' no transaction on this page
-                        P2 = 149
-                        e.Graphics.DrawString("X", New Font("Arial", 10, FontStyle.Regular), RedBrush, P2, Y1 - 7)
+                        SlotX = 149
+                        e.Graphics.DrawString("X", New Font("Arial", 10, FontStyle.Regular), RedBrush, SlotX, Y1 - 7)
                     Else
-                        RisingPositive = (SecondY - Y1) / 80
-                        For Y = P2 - 80 To P2
-                            e.Graphics.FillRectangle(RedBrush, Y, SecondY, 1, 1)
-                            SecondY = SecondY - RisingPositive
-                        Next Y
+                        Slope = (SecondY - Y1) / 80
+                        For X = SlotX - 80 To SlotX
+                            e.Graphics.FillRectangle(RedBrush, X, SecondY, 1, 1)
+                            SecondY = SecondY - Slope
+                        Next X
                     End If
 
                     e.HasMorePages = False

@@ -10,13 +10,13 @@ Partial Public Class Form1
         'Print Pie chart
 
         Dim StringDisplay As String
-        Dim PercentIncrement, PercentLine, MaximumLine As Single
-        Dim Negative As Integer
+        Dim StartDegrees, TotalAmount, SweepDegrees As Single
+        Dim ColourIndex As Integer
         Dim BrushArray(9) As Object
-        Dim RedBrush, CyanBrush, YellowBrush, OrangeBrush, BlueBrush, GrayBrush, IndigoBrush, GreenBrush, BrownBrush, LightGreenBrush, BlackBrush, WhiteBrush As SolidBrush
+        Dim RedBrush, LightSkyBlueBrush, YellowBrush, OrangeBrush, BlueBrush, GrayBrush, IndigoBrush, GreenBrush, BrownBrush, LightGreenBrush, BlackBrush, WhiteBrush As SolidBrush
         Dim PenBlack As New Pen(Color.Black)
         Dim TextLine As Integer = 50
-        Dim Display, EndLine As Integer
+        Dim Row, EndLine As Integer
 
         'Setup brushes.
 
@@ -27,7 +27,7 @@ Partial Public Class Form1
         GreenBrush = New SolidBrush(Color.Green)
         YellowBrush = New SolidBrush(Color.Yellow)
         OrangeBrush = New SolidBrush(Color.Orange)
-        CyanBrush = New SolidBrush(Color.LightSkyBlue)
+        LightSkyBlueBrush = New SolidBrush(Color.LightSkyBlue)
         GrayBrush = New SolidBrush(Color.Gray)
         IndigoBrush = New SolidBrush(Color.Indigo)
         BrownBrush = New SolidBrush(Color.Brown)
@@ -36,7 +36,7 @@ Partial Public Class Form1
         'Setup brush array.
 
         BrushArray(0) = RedBrush
-        BrushArray(1) = CyanBrush
+        BrushArray(1) = LightSkyBlueBrush
         BrushArray(2) = YellowBrush
         BrushArray(3) = OrangeBrush
         BrushArray(4) = BlueBrush
@@ -60,7 +60,7 @@ Partial Public Class Form1
             e.Graphics.DrawString("*Only the last 10 transactions are displayed.", New System.Drawing.Font("Arial", 10, FontStyle.Regular), BlackBrush, 865, 408) 'And write hint.
             e.Graphics.DrawString("Key", New System.Drawing.Font("Arial", 10, FontStyle.Regular), BlackBrush, 865, 108) 'Print heading.
             e.Graphics.DrawString("___", New System.Drawing.Font("Arial", 10, FontStyle.Regular), BlackBrush, 865, 110) 'Print line under heading.
-            PercentLine = 0
+            TotalAmount = 0
             ' The window is PrintNextLine to EndLine inclusive: at most 10 rows, cut short at the
             ' last transaction. For example, FirstTransactionRow 1 with 4 transactions and
             ' PrintNextLine 1 gives EndLine 4.
@@ -70,31 +70,31 @@ Partial Public Class Form1
                 EndLine = PrintNextLine + 9
             End If
             ' The total must be summed before drawing, because every slice angle depends on it.
-            For Display = PrintNextLine To EndLine
-                PercentLine = PercentLine + CType(DisplayArray(Display).Amount, Double)
+            For Row = PrintNextLine To EndLine
+                TotalAmount = TotalAmount + CType(DisplayArray(Row).Amount, Double)
             Next
-            ' Negative indexes BrushArray and the key, so it must start at 0. The 10 row limit
+            ' ColourIndex indexes BrushArray and the key, so it must start at 0. The 10 row limit
             ' keeps it at 9 or below, matching BrushArray(9).
-            Negative = 0
-            PercentIncrement = -90
+            ColourIndex = 0
+            StartDegrees = -90
             ' Key entries start at y 130 and step down 20 each, so ten entries reach y 310.
             TextLine = 130
-            For Display = PrintNextLine To EndLine
-                StringDisplay = DisplayArray(Display).Description
+            For Row = PrintNextLine To EndLine
+                StringDisplay = DisplayArray(Row).Description
                 If StringDisplay.Length > 30 Then
                     StringDisplay = StringDisplay.Remove(30, StringDisplay.Length - 30) 'Limit description to 30 characters.
                 End If
                 ' The slice angle is the share of the window total times 360. For example, amounts
                 ' 30 and 90 give a total of 120 and slices of 90 and 270 degrees.
-                MaximumLine = CType(CType(DisplayArray(Display).Amount, Double) / PercentLine * 360, Single)
+                SweepDegrees = CType(CType(DisplayArray(Row).Amount, Double) / TotalAmount * 360, Single)
                 ' Angles run clockwise from three o'clock, so starting at -90 puts the first slice
                 ' at twelve o'clock, and each slice starts where the last one ended.
-                e.Graphics.DrawPie(PenBlack, 420, 100, 300, 300, PercentIncrement, MaximumLine) 'Draw the pie slice.
-                e.Graphics.FillPie(BrushArray(Negative), 420, 100, 300, 300, PercentIncrement, MaximumLine) 'Fill the pie slice.
-                e.Graphics.FillRectangle(BrushArray(Negative), 810, TextLine, 5, 5) 'Print the key color.
+                e.Graphics.DrawPie(PenBlack, 420, 100, 300, 300, StartDegrees, SweepDegrees) 'Draw the pie slice.
+                e.Graphics.FillPie(BrushArray(ColourIndex), 420, 100, 300, 300, StartDegrees, SweepDegrees) 'Fill the pie slice.
+                e.Graphics.FillRectangle(BrushArray(ColourIndex), 810, TextLine, 5, 5) 'Print the key color.
                 e.Graphics.DrawString(StringDisplay, New System.Drawing.Font("Arial", 10, FontStyle.Regular), BlackBrush, 820, TextLine) 'Print the key description.
-                Negative += 1
-                PercentIncrement = PercentIncrement + MaximumLine
+                ColourIndex += 1
+                StartDegrees = StartDegrees + SweepDegrees
                 TextLine = TextLine + 20
             Next
         End If
