@@ -16,9 +16,8 @@ Partial Public Class AbortForm
     'Private Event Handled : AbortForm_Load
     'Event Created On : Dec 2004
     'Description : 
-    '              Loading the picture of Picturebox and Reading the reason of Termination from "AbortFile.txt"
-    '              Read the information from AbortFile.txt that is created earlier , Based on the reason it is terminated load the respective messagebox , icon and 
-    '              Picture
+    '              Loading the icon, the picture of Picturebox and the reason of Termination from AbortMessage,
+    '              which Abort sets before it shows this form
     '
     Private Sub AbortForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 

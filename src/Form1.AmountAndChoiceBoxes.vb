@@ -1,9 +1,6 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-#End Region
-
     ''' <summary>
     ''' Writes an edit in screen row 2 back to the record it shows. When ModeIndex is 2 it writes to
     ''' a transaction paged from StartRow. Any other ModeIndex writes to a regular payment paged

@@ -3,8 +3,6 @@ Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
 Imports System
-Imports System.Data.OleDb
-Imports Microsoft.Win32
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form

@@ -1,4 +1,3 @@
-Imports Microsoft.Win32
 Imports System.Drawing.Printing
 
 Partial Public Class Form1

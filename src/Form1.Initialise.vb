@@ -5,18 +5,9 @@ Imports System
 Imports System.Drawing.Printing
 Imports System.Drawing.Imaging
 Imports System.Drawing.Text
-Imports System.Runtime.InteropServices.Marshal
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
-
-#Region " Windows Form Designer generated code "
-
-#Region " Component Declarations "
-
-#End Region
-
-#End Region
 
     ''' <summary>
     ''' Prepares the form for use. It loads images and cursors, detects a printer, fills the fifteen

@@ -2,10 +2,6 @@ Option Explicit On
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
 #Region " Combo Box Code "
 
 #Region " Month "

@@ -3,7 +3,7 @@ Imports System.Drawing.Printing
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " PrintGraph2 Event (Generates a full page report with a bar graph in portrait mode)"
+#Region " PrintGraph2 Event (Generates a full page report with a bar graph in landscape mode)"
 
 
 Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintGraph2.PrintPage

@@ -1,6 +1,3 @@
-Imports System.Security.Cryptography
-Imports System.Data.OleDb
-Imports Microsoft.Win32
 Imports System.Drawing.Printing
 
 Partial Public Class Form1

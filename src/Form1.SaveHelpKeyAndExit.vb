@@ -1,16 +1,9 @@
 Option Strict On
 Option Explicit On 
 
-Imports System.Data.OleDb
-Imports Microsoft.VisualBasic.FileIO.FileSystem
-Imports Microsoft.Win32
 Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
-
-#Region " Windows Form Designer generated code "
-
-#End Region
 
     ''' <summary>
     ''' Works out which of three saves to do from the active account's flags: create a new account,

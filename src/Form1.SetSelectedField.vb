@@ -1,6 +1,3 @@
-Imports System.Windows.Forms.SendKeys
-
-
 Partial Public Class Form1 : Inherits System.Windows.Forms.Form
 
     ''' <summary>

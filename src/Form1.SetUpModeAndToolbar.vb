@@ -6,7 +6,6 @@ Imports System.IO
 Imports System.Drawing.Printing
 Imports System.Drawing
 Imports System.Windows.Forms
-Imports System.Data.OleDb
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form

@@ -1,16 +1,6 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region "Form Designer"
-
-#End Region
-
-#Region "My code"
-
-#Region "Old Code"
-
-#Region "Old Validation"
-
     ''' <summary>
     ''' Rows are checked in order and checking stops at the first fault. FaultFound and
     ''' SelectedField report the outcome to the caller.
@@ -330,8 +320,6 @@ Partial Public Class Form1
         End If
     End Sub
 
-#End Region
-
     ''' <summary>
     ''' Draws a frame with the statement title inside it, then lists the statement rows in
     ''' DisplayBox.
@@ -401,9 +389,5 @@ Partial Public Class Form1
         blackBrush.Dispose()
         drawFont.Dispose()
     End Sub
-
-#End Region
-
-#End Region
 
 End Class
