@@ -6,7 +6,6 @@ Partial Public Class Form1
 #Region "Printing"
 
     Private Sub PrintGraph1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintGraph1.PrintPage
-        Dim Idx1 As Integer
         Dim Idx2 As Integer
         Dim PageRowStart As Integer
         Dim PageRowEndCeiling As Integer
@@ -37,7 +36,6 @@ Partial Public Class Form1
 
         YPos = YPos + 30
         If NoOfAccounts > 0 Then
-            Idx1 = PrintNextLine
             ' A page holds up to 47 rows, PrintNextLine through PrintNextLine + 46 inclusive. For
             ' example, with FirstTransactionRow = 1 and 100 transactions, the pages cover rows
             ' 1-47, 48-94 and 95-100.
@@ -46,7 +44,7 @@ Partial Public Class Form1
             Else
                 PageRowEndCeiling = PrintNextLine + 46
             End If
-            For Idx2 = Idx1 To PageRowEndCeiling
+            For Idx2 = PrintNextLine To PageRowEndCeiling
                 ' Rows with an empty description print nothing but still use a 20-unit line.
                 If DisplayArray(Idx2).Description <> "" Then
                     If DisplayArray(Idx2).Cleared = "y" Then

@@ -52,10 +52,9 @@ Partial Public Class Form1
     'Setup
     Dim PrintPageSettings As New System.Drawing.Printing.PageSettings
     ''' <summary>
-    ''' PrintLine and PrintNextLine are form fields rather than locals, so their values carry over
-    ''' from one call to the next.
+    ''' PrintNextLine is a form field rather than a local, so its value carries over from one call
+    ''' to the next.
     ''' </summary>
-    Dim PrintLine As String
     Dim PrintNextLine As Integer
 
     ''' <summary>

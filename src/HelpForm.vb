@@ -17,10 +17,10 @@ Partial Public Class HelpForm
     Private Sub HelpForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Me.Icon = New System.Drawing.Icon(RootFileDirectory & "Help.ico")
-            Dim tsr As StreamReader
-            tsr = New StreamReader(RootFileDirectory & "HelpDocument.hlp")
-            HelpBox.Text = tsr.ReadToEnd
-            tsr.Close()
+            Dim HelpReader As StreamReader
+            HelpReader = New StreamReader(RootFileDirectory & "HelpDocument.hlp")
+            HelpBox.Text = HelpReader.ReadToEnd
+            HelpReader.Close()
             ' Puts the caret at the start with no text selected.
             HelpBox.Select(0, 0)
         Catch
