@@ -14,7 +14,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
     Dim GreenBrush As New SolidBrush(Color.Green)
 
     Dim Index As Integer = FirstTransactionRow
-    Dim I, J, GridLine, LabelValue, M, N, Interval As Integer
+    Dim I, J, GridLine, LabelValue, ZeroY, N, Interval As Integer
     Dim Max, Min, Value, YPosition As Single
     Dim GraphType, LabelString, StrDate, StrDesc As String
     Dim ScaleMax, ScaleMin, XCord, XAxisY, LabelY As Integer
@@ -649,10 +649,10 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
                 ' GridLine 5 (gridline 4), Value is about 0.364 and YPosition is about 298.
                 Value = ((ScaleMin + GridLine * Interval)) / Interval
                 YPosition = 391 - (GridLine * 20 - Value * 20)        'go up the ys axis
-                ' M holds the zero line as a whole number and every bar on this page is measured
+                ' ZeroY holds the zero line as a whole number and every bar on this page is measured
                 ' from it, including the opening balance bar. It is only set when there are
                 ' transactions.
-                M = CInt(YPosition)
+                ZeroY = CInt(YPosition)
 
                 e.Graphics.DrawString("zero", New Font("Arial", 7, FontStyle.Regular), GreenBrush, 92, YPosition)
 
@@ -720,8 +720,9 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
                         Loop
                         Value = ((DisplayArray(I).Balance) - (ScaleMin + GridLine * Interval)) / Interval
                         YPosition = 391 - (GridLine * 20 + Value * 20)        'go up the ys axis
-                        ' Positive bars are measured down to M rather than to the baseline at 392.
-                        e.Graphics.FillRectangle(RedBrush, XCord - 10, YPosition, 20, M - YPosition) 'upper graph (positive bar)
+                        ' Positive bars are measured down to ZeroY rather than to the baseline at
+                        ' 392.
+                        e.Graphics.FillRectangle(RedBrush, XCord - 10, YPosition, 20, ZeroY - YPosition) 'upper graph (positive bar)
 
                     Else
                         If DisplayArray(I).Balance < 0 Then
@@ -733,10 +734,10 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
                             Value = ((DisplayArray(I).Balance) - (ScaleMin + GridLine * Interval)) / Interval
                             YPosition = 391 - (GridLine * 20 + Value * 20)        'go up the ys axis
                             ' Negative bars start one unit below the zero line, so they never
-                            ' overlap the positive bars that end on M.
-                            e.Graphics.FillRectangle(RedBrush, XCord - 10, M + 1, 20, YPosition - M) 'lower graph (negative bar)
+                            ' overlap the positive bars that end on ZeroY.
+                            e.Graphics.FillRectangle(RedBrush, XCord - 10, ZeroY + 1, 20, YPosition - ZeroY) 'lower graph (negative bar)
                         Else
-                            e.Graphics.FillRectangle(RedBrush, XCord - 10, M, 20, 1)         'for zero amounts
+                            e.Graphics.FillRectangle(RedBrush, XCord - 10, ZeroY, 20, 1)         'for zero amounts
                         End If
                     End If
 
@@ -752,7 +753,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
                 e.Graphics.DrawString("Opening Balance", New Font("Arial", 7, FontStyle.Regular), BlackBrush, XCord - 36, LabelY)
 
                 ' The opening balance bar uses the same mapping as the transaction bars, measured
-                ' against M.
+                ' against ZeroY.
                 If ActiveOpeningBalance > 0 Then
                     GridLine = 0
                     Do Until ActiveOpeningBalance < ScaleMin + GridLine * Interval Or GridLine = 14
@@ -761,7 +762,7 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
                     Value = (ActiveOpeningBalance - (ScaleMin + GridLine * Interval)) / Interval
                     YPosition = 391 - (GridLine * 20 + Value * 20)        'go up the ys axis
 
-                    e.Graphics.FillRectangle(RedBrush, XCord - 10, YPosition, 20, M - YPosition)     'positive opening bar
+                    e.Graphics.FillRectangle(RedBrush, XCord - 10, YPosition, 20, ZeroY - YPosition)     'positive opening bar
                 Else
                     If ActiveOpeningBalance < 0 Then                                        'negative opening bar
                         GridLine = 0
@@ -770,13 +771,13 @@ Private Sub PrintGraph2_PrintPage(ByVal sender As System.Object, ByVal e As Syst
                         Loop
                         Value = (ActiveOpeningBalance - (ScaleMin + GridLine * Interval)) / Interval        'go up from zero level
                         YPosition = 391 - (GridLine * 20 + Value * 20)
-                        e.Graphics.FillRectangle(RedBrush, XCord - 10, M + 1, 20, YPosition - M)
+                        e.Graphics.FillRectangle(RedBrush, XCord - 10, ZeroY + 1, 20, YPosition - ZeroY)
 
                     ElseIf NoOfTransactions = 0 Then                                        'if there are no transactions
                         e.Graphics.FillRectangle(RedBrush, XCord - 10, 391, 20, 1)
 
                     Else                                                                    'if opening value is 0.00
-                        e.Graphics.FillRectangle(RedBrush, XCord - 10, M, 20, 1)
+                        e.Graphics.FillRectangle(RedBrush, XCord - 10, ZeroY, 20, 1)
                     End If
                 End If
                 e.HasMorePages = False
